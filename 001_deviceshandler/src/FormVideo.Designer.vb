@@ -1,0 +1,159 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FormVideo
+    Inherits System.Windows.Forms.Form
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormVideo))
+        Me.PictureBoxCornice = New System.Windows.Forms.PictureBox()
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerKeyb = New System.Windows.Forms.Timer(Me.components)
+        Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
+        Me.PictureBoxContents = New System.Windows.Forms.PictureBox()
+        Me.AxWindowsMediaPlayer2 = New AxWMPLib.AxWindowsMediaPlayer()
+        Me.ButtonMinimize = New System.Windows.Forms.Button()
+        Me.btnHome = New System.Windows.Forms.Button()
+        CType(Me.PictureBoxCornice, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBoxContents, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AxWindowsMediaPlayer2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'PictureBoxCornice
+        '
+        Me.PictureBoxCornice.BackColor = System.Drawing.Color.Black
+        Me.PictureBoxCornice.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.PictureBoxCornice.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PictureBoxCornice.Location = New System.Drawing.Point(0, 0)
+        Me.PictureBoxCornice.Name = "PictureBoxCornice"
+        Me.PictureBoxCornice.Size = New System.Drawing.Size(600, 369)
+        Me.PictureBoxCornice.TabIndex = 0
+        Me.PictureBoxCornice.TabStop = False
+        '
+        'Timer1
+        '
+        Me.Timer1.Interval = 300
+        '
+        'TimerKeyb
+        '
+        Me.TimerKeyb.Enabled = True
+        Me.TimerKeyb.Interval = 200
+        '
+        'Timer3
+        '
+        Me.Timer3.Interval = 5000
+        '
+        'PictureBoxContents
+        '
+        Me.PictureBoxContents.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PictureBoxContents.BackColor = System.Drawing.Color.Black
+        Me.PictureBoxContents.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.PictureBoxContents.Location = New System.Drawing.Point(311, 181)
+        Me.PictureBoxContents.Name = "PictureBoxContents"
+        Me.PictureBoxContents.Size = New System.Drawing.Size(228, 167)
+        Me.PictureBoxContents.TabIndex = 112
+        Me.PictureBoxContents.TabStop = False
+        '
+        'AxWindowsMediaPlayer2
+        '
+        Me.AxWindowsMediaPlayer2.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.AxWindowsMediaPlayer2.Enabled = True
+        Me.AxWindowsMediaPlayer2.Location = New System.Drawing.Point(35, 50)
+        Me.AxWindowsMediaPlayer2.Name = "AxWindowsMediaPlayer2"
+        Me.AxWindowsMediaPlayer2.OcxState = CType(resources.GetObject("AxWindowsMediaPlayer2.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.AxWindowsMediaPlayer2.Size = New System.Drawing.Size(260, 144)
+        Me.AxWindowsMediaPlayer2.TabIndex = 111
+        Me.AxWindowsMediaPlayer2.Visible = False
+        '
+        'ButtonMinimize
+        '
+        Me.ButtonMinimize.AutoSize = True
+        Me.ButtonMinimize.BackColor = System.Drawing.Color.DimGray
+        Me.ButtonMinimize.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ButtonMinimize.FlatAppearance.BorderColor = System.Drawing.Color.Black
+        Me.ButtonMinimize.FlatAppearance.BorderSize = 0
+        Me.ButtonMinimize.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
+        Me.ButtonMinimize.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
+        Me.ButtonMinimize.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.ButtonMinimize.ForeColor = System.Drawing.Color.Transparent
+        Me.ButtonMinimize.Location = New System.Drawing.Point(566, 14)
+        Me.ButtonMinimize.Margin = New System.Windows.Forms.Padding(0)
+        Me.ButtonMinimize.Name = "ButtonMinimize"
+        Me.ButtonMinimize.Size = New System.Drawing.Size(20, 20)
+        Me.ButtonMinimize.TabIndex = 147
+        Me.ButtonMinimize.UseVisualStyleBackColor = False
+        '
+        'btnHome
+        '
+        Me.btnHome.AutoSize = True
+        Me.btnHome.BackColor = System.Drawing.Color.DimGray
+        Me.btnHome.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnHome.FlatAppearance.BorderColor = System.Drawing.Color.Black
+        Me.btnHome.FlatAppearance.BorderSize = 0
+        Me.btnHome.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
+        Me.btnHome.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent
+        Me.btnHome.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnHome.ForeColor = System.Drawing.Color.Transparent
+        Me.btnHome.Location = New System.Drawing.Point(561, 149)
+        Me.btnHome.Margin = New System.Windows.Forms.Padding(0)
+        Me.btnHome.Name = "btnHome"
+        Me.btnHome.Size = New System.Drawing.Size(30, 30)
+        Me.btnHome.TabIndex = 148
+        Me.btnHome.UseVisualStyleBackColor = False
+        '
+        'FormVideo
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.Black
+        Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ClientSize = New System.Drawing.Size(600, 369)
+        Me.Controls.Add(Me.btnHome)
+        Me.Controls.Add(Me.ButtonMinimize)
+        Me.Controls.Add(Me.PictureBoxContents)
+        Me.Controls.Add(Me.AxWindowsMediaPlayer2)
+        Me.Controls.Add(Me.PictureBoxCornice)
+        Me.DoubleBuffered = True
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
+        Me.Location = New System.Drawing.Point(800, 100)
+        Me.Name = "FormVideo"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "ZOOM"
+        CType(Me.PictureBoxCornice, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBoxContents, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AxWindowsMediaPlayer2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents AxWindowsMediaPlayer2 As AxWMPLib.AxWindowsMediaPlayer
+    Friend WithEvents PictureBoxCornice As System.Windows.Forms.PictureBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents TimerKeyb As System.Windows.Forms.Timer
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents PictureBoxContents As System.Windows.Forms.PictureBox
+    Friend WithEvents ButtonMinimize As System.Windows.Forms.Button
+    Friend WithEvents btnHome As Button
+End Class

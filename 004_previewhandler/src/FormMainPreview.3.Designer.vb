@@ -1,0 +1,50 @@
+Partial Class FormMainPreview
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ListBoxPortName As System.Windows.Forms.ListBox
+    Friend WithEvents ListBoxReadMidi As System.Windows.Forms.ListBox
+    Friend WithEvents TimerKeyb As System.Windows.Forms.Timer
+    Friend WithEvents LabelMidiCommand As System.Windows.Forms.Label
+    Friend WithEvents ButtonMinimize As System.Windows.Forms.Button
+    Friend WithEvents TimerSyncA12 As System.Windows.Forms.Timer
+    Friend WithEvents TimerStopVideo As System.Windows.Forms.Timer
+    Friend WithEvents TimerDebugAudio As System.Windows.Forms.Timer
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LabelLinkQuaviren As System.Windows.Forms.Label
+    Friend WithEvents LabelTwitter As System.Windows.Forms.Label
+    Friend WithEvents LabelLinkFaceBook As System.Windows.Forms.Label
+    Friend WithEvents LabelLinkYoutube As System.Windows.Forms.Label
+    Friend WithEvents LabelModuleName As System.Windows.Forms.Label
+    Friend WithEvents ButtonNextModule As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrevModule As System.Windows.Forms.Button
+    Friend WithEvents CheckBoxModuleOn As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelCoverPage As System.Windows.Forms.Label
+    Friend WithEvents LabelAudio12 As System.Windows.Forms.Label
+    Friend WithEvents LabelAllCode As System.Windows.Forms.Label
+    Friend WithEvents PanelMenu As System.Windows.Forms.Panel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents ButtonPList As System.Windows.Forms.Button
+    Friend WithEvents ButtonAudio As System.Windows.Forms.Button
+    Friend WithEvents PanelHelp As System.Windows.Forms.Panel
+    Friend WithEvents ButtonHELP As System.Windows.Forms.Button
+    Friend WithEvents PanelPList As System.Windows.Forms.Panel
+    Friend WithEvents PanelAudio As System.Windows.Forms.Panel
+    Friend WithEvents ButtonAudio2 As System.Windows.Forms.Button
+    Friend WithEvents ButtonAudio1 As System.Windows.Forms.Button
+    Friend WithEvents LabelVersion As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents LabelVolumeL As System.Windows.Forms.Label
+    Friend WithEvents LabelVolumeR As System.Windows.Forms.Label
+    Friend WithEvents LabelBalance As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents LabelVolume As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ButtonLooper As System.Windows.Forms.Button
+    Friend WithEvents ButtonDx As System.Windows.Forms.Button
+End Class
