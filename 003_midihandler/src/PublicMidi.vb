@@ -30,14 +30,7 @@ Module PublicMidi
     Public arrayASCII(255) As blkASCII
     Public pathProject As String = ""
     Public nameProject As String = ""
-    Public bufferReadable As Boolean = False
-    Public bufferMIDIin As String = ""
     Public MidiType As String = ""
-    ''' <summary>
-    ''' Ring of 21 slots (0 to 20) filled by SerialPort_DataReceived through index_1, which wraps
-    ''' back to 0.
-    ''' </summary>
-    Public BufferRS232(20) As String
     'input/output msgBox
     Public MsgBoxPointer As String = ""
     Public MsgBoxLook As String = "YesNoCancel"
@@ -57,7 +50,6 @@ Module PublicMidi
     Public midiModuleSequenceGen As Boolean = False
     Public midiChannelNumberGen As Int16 = 0
 
-    Public index_1, index_2 As Int16
     Public sectionPointer As String = ""
 
 End Module

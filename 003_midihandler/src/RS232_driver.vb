@@ -6,6 +6,14 @@ Module RS232_driver
 
 	Public port_rs232 As New SerialPort
     Public car_str As String = ""
+    Public bufferReadable As Boolean = False
+    Public bufferMIDIin As String = ""
+    ''' <summary>
+    ''' Ring of 21 slots (0 to 20) filled by SerialPort_DataReceived through index_1, which wraps
+    ''' back to 0.
+    ''' </summary>
+    Public BufferRS232(20) As String
+    Public index_1, index_2 As Int16
 
     Private ControlChange As String = "B"
     Private ProgramChange As String = "C"
