@@ -467,6 +467,7 @@ Partial Public Class FormMainMidi
         ButtonModeManual.ForeColor = Color.Lime
         LabelMode.Text = "MANUAL"
         ButtonStore.Visible = True
+        TimerMidiRec.Stop()
 
     End Sub
 
@@ -500,6 +501,7 @@ Partial Public Class FormMainMidi
         ' In live mode Store is offered only for sequence modules. In manual mode it is always
         ' shown, matching the rule in the module click handler.
         ButtonStore.Visible = ModuleSequence
+        TimerMidiRec.Start()
 
     End Sub
 

@@ -33,7 +33,7 @@ Partial Public Class FormMainMidi
                     Me.PanelPlist.Controls.Item(intInd).ForeColor = Color.Lime
                     PPlist_name_old = Me.PanelPlist.Controls.Item(intInd).Name
                     ' The new playlist starts at its first song.
-                    indicePLSong = "00"
+                    indicePLSong = arrayIndexSong(0)
                 Else
                     Dim intInd1 As Int16
                     ' The first loop already cleared the old highlight, so it is restored when the

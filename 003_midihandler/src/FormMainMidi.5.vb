@@ -14,12 +14,6 @@ Partial Public Class FormMainMidi
     Private Const MIDI_COMMAND_EXECUTE As String = "NAME STORED.FIRST PRESS RED BUTTON TO START RECORDING"
     Private Const REC_END As String = "END RECORDING"
 
-    Private ModuleName As String
-
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As System.Windows.Forms.Keys) As Short
-
-    Private Const MAX_N_SONG_NOTEXISTING As Int32 = 100
-
 
     Private Sub ButtonPlay_MouseLeave(sender As Object, e As EventArgs) Handles btnPlayPause.MouseLeave
         btnPlayPause.BackgroundImage = IIf(PlayPressed, ClassPMS.ImgByResources("PAUSE", "ALL"), ClassPMS.ImgByResources("PLAY", "ALL"))
@@ -80,8 +74,8 @@ Partial Public Class FormMainMidi
                         sec_100 = 0
                         ' Setting both ring positions equal marks the receive buffer empty, so
                         ' bytes received before recording starts are dropped.
-                        PublicMidi.index_1 = 0
-                        PublicMidi.index_2 = 0
+                        RS232_driver.index_1 = 0
+                        RS232_driver.index_2 = 0
                         store_corrispondenze()
                     Else
                         outLabelWarning(LabelWarning, True, MIDI_CODE_ERROR, True, 2000, True)
@@ -476,11 +470,13 @@ Partial Public Class FormMainMidi
     Private Sub TimerDebug_Tick(sender As Object, e As EventArgs) Handles TimerDebug.Tick
         Dim ParseComplete As Boolean
         Dim PendingSync As Boolean
+        ' Mono's SerialPort raises no DataReceived, so waiting bytes are fetched here.
+        If isPortOpen() AndAlso port_rs232.BytesToRead > 0 Then SerialPort_DataReceived(port_rs232, Nothing)
         ' index_1 and index_2 are the write and read positions of the receive ring; equal means
         ' empty. One entry is consumed per tick, and the read position wraps to 0 after UBound.
-        If PublicMidi.index_1 <> PublicMidi.index_2 Then
+        If RS232_driver.index_1 <> RS232_driver.index_2 Then
             If CheckBoxFrameAnalyzer.Checked Then
-                frameInput = frameInput & PublicMidi.BufferRS232(PublicMidi.index_2)
+                frameInput = frameInput & RS232_driver.BufferRS232(RS232_driver.index_2)
                 ParseComplete = False
                 PendingSync = False
                 ' This loop ends only through the PendingSync exit, so FrameParseBytes must set
@@ -519,10 +515,10 @@ Partial Public Class FormMainMidi
                 Loop While True
                 If frameInput = "" Then firstByteAnalyzed = False
             Else
-                If ScanTrace Then OutFrame(PublicMidi.BufferRS232(PublicMidi.index_2))
+                If ScanTrace Then OutFrame(RS232_driver.BufferRS232(RS232_driver.index_2))
             End If
-            PublicMidi.index_2 += 1
-            If PublicMidi.index_2 > UBound(PublicMidi.BufferRS232) Then PublicMidi.index_2 = 0
+            RS232_driver.index_2 += 1
+            If RS232_driver.index_2 > UBound(RS232_driver.BufferRS232) Then RS232_driver.index_2 = 0
         End If
     End Sub
 

@@ -17,7 +17,7 @@ Partial Public Class FormMainMidi
 
             If DimStrings > 0 Then
                 ' For a line such as "3-Keys-S" this takes "Keys", the text between the dashes.
-                LabelModuleName.Text = arrayINI_MIDI(0).Substring(arrayINI_MIDI(0).IndexOfAny("-") + 1, arrayINI_MIDI(0).LastIndexOf("-") - 2)
+                LabelModuleName.Text = arrayINI_MIDI(0).Substring(arrayINI_MIDI(0).IndexOfAny("-") + 1, arrayINI_MIDI(0).LastIndexOf("-") - arrayINI_MIDI(0).IndexOfAny("-") - 1)
                 ' Only the suffix "S" marks a sequence module. Any other suffix shows the random
                 ' image.
                 ModuleSequence = IIf(arrayINI_MIDI(0).Substring(arrayINI_MIDI(0).LastIndexOf("-") + 1) = "S", True, False)
@@ -552,7 +552,7 @@ Partial Public Class FormMainMidi
         SecondsSong = Math.Truncate(ValTime) Mod 60
         ' Keeps only the tenths digit. For 83.4 s this gives 834 - 830 = 4, and the label reads
         ' "01:23:4".
-        csSong = ValTime * 10 - (ValTime * 10) \ 10 * 10
+        csSong = ValTime * 10 - ((ValTime * 10) \ 10) * 10
         LabelTime.Text = Format(MinutesSong, "0#") & ":" & Format(SecondsSong, "0#") & ":" & csSong.ToString
     End Sub
 

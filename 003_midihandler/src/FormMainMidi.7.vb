@@ -176,12 +176,12 @@ Partial Public Class FormMainMidi
     End Sub
 
     ''' <summary>
-    ''' Capitalises the first character and lowercases the rest, e.g. "COM3" gives "Com3". Throws
-    ''' ArgumentException on Nothing or "".
+    ''' Capitalises the first character and keeps the rest, e.g. "com3" gives "Com3" and
+    ''' "/dev/ttyUSB0" stays as it is. Throws ArgumentException on Nothing or "".
     ''' </summary>
     Public Function FirstCharToUpper(ByVal input As String) As String
         If String.IsNullOrEmpty(input) Then Throw New ArgumentException("Stringa nulla o vuota")
-        Return input.First().ToString().ToUpper() + input.Substring(1).ToLower()
+        Return input.First().ToString().ToUpper() + input.Substring(1)
     End Function
 
     ''' <summary>

@@ -42,7 +42,6 @@ Module RS232_driver
                     .Parity = Parity
                     .StopBits = StopBits.One
                     .ReadTimeout = ReadTimeout
-                    .ReceivedBytesThreshold = 1
                     .Open()
                     ' Only "None" and "Xon/Xoff" keep DTR and RTS low; any other value raises
                     ' both.

@@ -74,9 +74,12 @@ Partial Public Class FormMainPreview
             AxWindowsMediaPlayer2.Ctlcontrols.play()
 
         ElseIf e.KeyChar = "-" And LooperEnable Then
-
+            ' The last clicked looper marker moves one second back or on.
+            If Looper_A_Click Then Regolazione_1sec("S", min_looperA * 60 + sec_looperA - 1)
+            If Looper_B_Click Then Regolazione_1sec("D", min_looperB * 60 + sec_looperB - 1)
         ElseIf e.KeyChar = "+" And LooperEnable Then
-
+            If Looper_A_Click Then Regolazione_1sec("S", min_looperA * 60 + sec_looperA + 1)
+            If Looper_B_Click Then Regolazione_1sec("D", min_looperB * 60 + sec_looperB + 1)
         End If
 
     End Sub

@@ -114,6 +114,8 @@ Partial Public Class FormMainPreview
             LabelModuleName.Enabled = True
             arrayINI_MIDI(0).Abilitato = True
             init_midi()
+            ' The song was read before the modules were known: its first frame goes out now.
+            SetAllPositionMidi()
         Else
             outLabelWarning(LabelWarning, True, NO_MIDI_TEXT, True, 2000)
         End If
@@ -319,7 +321,7 @@ Partial Public Class FormMainPreview
         idSongPublic = ArrayIdPlist(indexPointerPList).ArrayIdSong(indexPointerSong).id
         PosizioneIndicatoreSn = 0
         PosizioneIndicatoreDx = 0
-        fill_all_items_of_song(pathProject, nameProject, idSongPublic, SongName, CoverPage, CoverPage1Visible, CoverPage2Visible, CoverPage3Visible, Audio1ToPlay, Audio2ToPlay, TimeSong1, TimeSong2, device1_type, device2_type, device3_type, MidiFlag, MidiFile, loop_s, NLoop, ContinueNextSong, NSecPause, Album, Author, Genre, PosizioneIndicatoreSn, min_looperA, sec_looperB, PosizioneIndicatoreDx, min_looperB, sec_looperB)
+        fill_all_items_of_song(pathProject, nameProject, idSongPublic, SongName, CoverPage, CoverPage1Visible, CoverPage2Visible, CoverPage3Visible, Audio1ToPlay, Audio2ToPlay, TimeSong1, TimeSong2, device1_type, device2_type, device3_type, MidiFlag, MidiFile, loop_s, NLoop, ContinueNextSong, NSecPause, Album, Author, Genre, PosizioneIndicatoreSn, min_looperA, sec_looperA, PosizioneIndicatoreDx, min_looperB, sec_looperB)
         ' "--" marks a track with no file. The label text set here decides in init_play_song which
         ' player is heard.
         If Audio1ToPlay <> "--" Or Audio2ToPlay <> "--" Then
@@ -356,6 +358,7 @@ Partial Public Class FormMainPreview
         ' The default output device is looked up again on every song load, so a change of the
         ' Windows default device is followed.
         device = DevEnum.GetDefaultAudioEndpoint(EDataFlow.eRender, ERole.eMultimedia)
+        AddHandler device.AudioEndpointVolume.OnVolumeNotification, AddressOf AudioEndpointVolume_OnVolumeNotification
         AxWindowsMediaPlayerD1.settings.volume = 0
         AxWindowsMediaPlayerD2.settings.volume = 0
         AxWindowsMediaPlayerD3.settings.volume = 0

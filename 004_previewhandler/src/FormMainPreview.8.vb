@@ -474,8 +474,8 @@ Partial Public Class FormMainPreview
     End Sub
 
     ''' <summary>
-    ''' tempoval is in seconds. "S" moves ButtonSn back by one second's worth of pixels, and "D"
-    ''' places ButtonDx at tempoval seconds. With TimeSong 240, a bar at Left 20 and Width 400, 90 s
+    ''' tempoval is in seconds. "S" places ButtonSn and "D" places ButtonDx at tempoval seconds.
+    ''' With TimeSong 240, a bar at Left 20 and Width 400, 90 s
     ''' gives 90 * 1.667 + 13 = 163. Any other SD only updates the label and rewrites the current
     ''' values.
     ''' </summary>
@@ -486,7 +486,7 @@ Partial Public Class FormMainPreview
         LabelTime.Text = Format(minutesValue, "0#") & ":" & Format(secondsValue, "0#") & ":0"
         If SD = "S" Then
             With ButtonSn
-                .Left = CInt(.Left - (ProgressBarPL1.Width - 7) / TimeSong)
+                .Left = CInt(tempoval * (ProgressBarPL1.Width / TimeSong) + ProgressBarPL1.Left - 7)
             End With
             PosizioneIndicatoreSn = ConvertiLeft("S", ButtonSn.Left)
             min_looperA = minutesValue

@@ -1,10 +1,13 @@
 /* Stands in for a real serial port's modem lines and serial settings when the port is a pseudo-terminal
  * (the program end of the socat pair made by stubs/midi-device). LD_PRELOAD=libptyshim.so wraps ioctl:
  * when a pty refuses TIOCMGET/TIOCMSET/TIOCMBIS/TIOCMBIC/TIOCGSERIAL/TIOCSSERIAL (as Mono's SerialPort
- * asks them), the call succeeds and works on lines and settings kept here per file descriptor. */
+ * asks them), the call succeeds and works on lines and settings kept here per file descriptor.
+ * It also stands in for Windows' path separator where MONO_IOMAP does not reach: libgdiplus (Image.FromFile)
+ * opens files with fopen, so a path with backslashes that fopen cannot open is tried again with slashes. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
+#include <stdio.h>
 #include <stdarg.h>
 #include <string.h>
 #include <sys/ioctl.h>
@@ -55,4 +58,22 @@ int ioctl(int fd, unsigned long request, ...)
         return r;
     }
     return 0;
+}
+
+FILE *fopen(const char *path, const char *mode)
+{
+    static FILE *(*real_fopen)(const char *, const char *);
+    char p[4096], *c;
+    FILE *f;
+
+    if (!real_fopen)
+        real_fopen = (FILE *(*)(const char *, const char *))dlsym(RTLD_NEXT, "fopen");
+    f = real_fopen(path, mode);
+    if (f || !path || !strchr(path, '\\') || strlen(path) >= sizeof p)
+        return f;
+    strcpy(p, path);
+    for (c = p; *c; c++)
+        if (*c == '\\')
+            *c = '/';
+    return real_fopen(p, mode);
 }

@@ -103,6 +103,6 @@ Public Class LibTests
         Dim classPMS As New HandlerImgDLL.ClassPMS
         Assert.NotNull(classPMS.ImgByResources("SEQUENCE", "midi_handler"))
         Assert.Null(classPMS.ImgByResources("SEQUENCE", "ALL"))
-        Assert.NotNull(HandlerImgDLL.ImgByResources("PLAY", "ALL"))
+        Assert.NotNull(HandlerImgDLL.ImgByResources("NO", "ALL"))
     End Sub
 End Class
