@@ -16,10 +16,12 @@ Partial Public Class FormMainDevice
         ' Saves the automation setting (unchecked, so automation) for this device at startup.
         SetAutomatioManual(pathProject, nameProject, CheckBoxNoAutomation.Checked, DeviceNum)
         PanelAudio.Left = LEFT_PANELS
+        PanelAudio.Top = TOP_PANEL_AUDIO
         ButtonAudio1.ForeColor = Color.Lime
         ButtonAudio2.ForeColor = Color.White
         RadioButtonA1.Checked = True
         PanelFloat.Left = LEFT_PANELS
+        PanelFloat.Top = TOP_PANEL_FLOAT
         ButtonFloat_Yes.ForeColor = Color.White
         ButtonFloat_No.ForeColor = Color.Lime
         show_form_float = False
@@ -33,7 +35,7 @@ Partial Public Class FormMainDevice
                 ' One playlist entry needs no extra height. For example, 4 playlists give UBound
                 ' 3, so the height is 35 + 15 * 3 = 80.
                 .Height = 35 + 15 * UBound(array_plist)
-                .Width = 15 + char_detect(array_plist, "Arial", 8.25F)
+                .Width = 15 + ClassPMS_Support.char_detect(array_plist, "Arial", 8.25F)
                 CreateLabelPList()
                 For indice = 0 To .Controls.Count - 1
                     ' Highlights the label whose Name matches the current playlist, and remembers
@@ -360,9 +362,11 @@ Partial Public Class FormMainDevice
         Dim idSongOther As Boolean = False
         Dim idSong As Integer = 0
 
-        Do Until idSongOther
+        Dim tries As Short = 0
+        Do Until idSongOther Or tries > UBound(arrayIndexSong)
             ' Steps back one song and wraps from index 0 to the last index. Songs that songExists
-            ' rejects are skipped, so the loop repeats until one is accepted.
+            ' rejects are skipped, each song being tried once at most.
+            tries += 1
             IndexArrayIdSong = IIf(IndexArrayIdSong = 0, UBound(arrayIndexSong), IndexArrayIdSong - 1)
             If songExists(pathProject, nameProject, indicePL, arrayIndexSong(IndexArrayIdSong), idSong) Then
                 idSongOther = True
@@ -409,9 +413,11 @@ Partial Public Class FormMainDevice
         Dim idSongOther As Boolean = False
         Dim idSong As Integer = 0
 
-        Do Until idSongOther
+        Dim tries As Short = 0
+        Do Until idSongOther Or tries > UBound(arrayIndexSong)
             ' Steps forward one song and wraps from the last index to 0. Songs that songExists
             ' rejects are skipped, as in Prev_song.
+            tries += 1
             IndexArrayIdSong = IIf(IndexArrayIdSong = UBound(arrayIndexSong), 0, IndexArrayIdSong + 1)
             If songExists(pathProject, nameProject, indicePL, arrayIndexSong(IndexArrayIdSong), idSong) Then
                 idSongOther = True

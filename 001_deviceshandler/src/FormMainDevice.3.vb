@@ -129,7 +129,7 @@ Partial Public Class FormMainDevice
 #End Region
 #Region "LOAD_CONTENTS"
     Public Sub ContentsScrolling(indexInitThumb As Short)
-        Dim CornyceCont As Short = 0
+        Dim CornyceCont As Short = indexInitThumb - 1
         Dim indexcorrente As Integer
         MaxNumThumb = 0
         If Not IsNothing(arrayThumbnail) Then
@@ -138,7 +138,7 @@ Partial Public Class FormMainDevice
         For indexcorrente = indexInitThumb To indexInitThumb + 3
             Select Case indexcorrente
                 Case indexInitThumb 'disegno la prima cornice
-                    ' CornyceCont is the slot number, 0 to 3, and it is compared with the total
+                    ' CornyceCont is the array index of the frame's thumbnail, compared with the
                     ' thumbnail count. With indexInitThumb 1 and two thumbnails, frames 1 and 2
                     ' get media and frames 3 and 4 get the empty-frame picture.
                     If CornyceCont < MaxNumThumb Then

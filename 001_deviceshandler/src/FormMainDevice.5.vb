@@ -358,7 +358,7 @@ Partial Public Class FormMainDevice
             LabelWarning.Visible = False
         End If
     End Sub
-    Private Sub TimerWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerWarning_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerWarning.Tick
         ' This clears the form's LabelWarning field, not the label passed to outLabelWarning,
         ' which hides it by the same name.
         LabelWarning.Text = ""

@@ -34,7 +34,7 @@ Public Class FormTablet
             arrayGeometry(2) = Me.Width.ToString
             arrayGeometry(3) = Me.Height.ToString
             ' Written on every change, so a drag rewrites the file on each mouse move. The
-            ' PoomData folder must already exist, because WriteAllLines does not create it.
+            ' QuavirenData folder must already exist, because WriteAllLines does not create it.
             File.WriteAllLines(dirEseguibile & "\T_Geometry.txt", arrayGeometry)
         End If
         'routine arrotonda bordi window
@@ -108,7 +108,7 @@ Public Class FormTablet
     'proprietà FORM
     Sub init()
         'dichiarazione percorso per memorizzare dati
-        dirEseguibile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\PoomData"
+        dirEseguibile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\QuavirenData"
 
         'gestione dimensione forms
         Me.Left = 0

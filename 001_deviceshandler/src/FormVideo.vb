@@ -318,7 +318,7 @@ Public Class FormVideo
         AxWindowsMediaPlayer2.URL = videofile
         ' Only this exact path starts Timer3, which pauses playback once after 5 seconds and then
         ' stops itself.
-        If AxWindowsMediaPlayer2.URL = dirEseguibile + "\Media_files\QUAVIREN_video.mp4" Then
+        If AxWindowsMediaPlayer2.URL = dirEseguibile + "\Media_files\POOM_video.mp4" Then
             Timer3.Start()
         End If
 
