@@ -83,6 +83,10 @@ Partial Public Class FormMainPreview
         End If
 
     End Sub
+    Private Sub FormMainPreview_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
+        ' Space already toggled play on KeyPress: the focused button must not click on its release.
+        e.Handled = (e.KeyCode = Keys.Space)
+    End Sub
 
 
     Private Sub ButtonAudio_MouseEnter(sender As Object, e As EventArgs) Handles ButtonAudio.MouseEnter
@@ -291,6 +295,7 @@ Partial Public Class FormMainPreview
                 ' at least one song.
                 indicePLSong = ArrayIdPlist(indexPointerPList).ArrayIdSong(indexPointerSong).idSong
                 readDataSong()
+                init_looper()
 
                 Exit For
             End If

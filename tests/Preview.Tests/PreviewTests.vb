@@ -204,6 +204,31 @@ Public Class PreviewTests
     End Sub
 
     <Fact>
+    Public Sub ChoosingAPlaylistPutsTheLooperAtItsSongsMarkers()
+        Start()
+        Dim a As Button = Ctl(Of Button)("ButtonSn")
+        Dim firstLeft As Integer = a.Left
+        Raise(Ctl(Of Button)("ButtonLooper"), "OnClick")
+        Raise(a, "OnMouseClick")
+        Key("+"c)
+        Key("+"c)
+        Assert.NotEqual(firstLeft, a.Left)
+        Raise(Ctl(Of Panel)("PanelPList").Controls("Encore"), "OnMouseDown")
+        Assert.Equal(firstLeft, a.Left)
+    End Sub
+
+    <Fact>
+    Public Sub SpaceTogglesPlayOnceWhileAButtonHasTheFocus()
+        Start()
+        Dim play As Button = Ctl(Of Button)("btnPlayPause")
+        play.Focus()
+        Key(" "c)
+        Dim keyUp As Message = Message.Create(play.Handle, &H101, New IntPtr(Keys.Space), IntPtr.Zero)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(play, {keyUp})
+        Assert.True(Member("PlayPressed"))
+    End Sub
+
+    <Fact>
     Public Sub AudioChoiceFadersAndMutesSetTheHeardPlayer()
         Start()
         Dim player1 = Ctl(Of AxWindowsMediaPlayer)("AxWindowsMediaPlayer1")
