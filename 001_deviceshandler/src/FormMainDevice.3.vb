@@ -427,9 +427,9 @@ Partial Public Class FormMainDevice
         Else
             LimInf = ArraySequence(i - 1).x_marker
         End If
-        ' Both of the last two entries are bounded above by the end of the bar, not by the next
-        ' marker. If xMarker matches no entry, i ends past UBound and this branch is taken.
-        If i > UBound(ArraySequence) - 2 Then
+        ' The last entry is bounded above by the end of the bar, the others by the next marker.
+        ' If xMarker matches no entry, i ends past UBound and this branch is taken.
+        If i > UBound(ArraySequence) - 1 Then
             LimSup = ProgressBarPL1.Left + ProgressBarXsize - 6
         Else
             LimSup = ArraySequence(i + 1).x_marker

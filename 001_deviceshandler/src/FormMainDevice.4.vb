@@ -310,11 +310,8 @@ Partial Public Class FormMainDevice
                     SubCodeFileName = arrayThumbnail(PointerThumb).CodeFileName
                     ArraySequence(indexMarker).CodeFileName = SubCodeFileName.Substring(0, 7) & ClassPMS_Support.HEX32(indexMarker + 1, 2)
                     ArraySequence(indexMarker).FileName = arrayThumbnail(PointerThumb).FileName
-                    ' Math.Round((pos * 10) / 10) is Math.Round(pos), with banker's rounding, so
-                    ' 12.34 and 12.5 both store 120. The marker drawn above used the unrounded
-                    ' 123.4, so the stored time and the drawn position can differ by up to 5.
-                    TimeFromStart = Math.Round((CurrentPositionPlayerSet * 10) / 10)
-                    ArraySequence(indexMarker).TimeFromStart = TimeFromStart * 10
+                    TimeFromStart = Math.Round(CurrentPositionPlayerSet * 10)
+                    ArraySequence(indexMarker).TimeFromStart = TimeFromStart
                     ArraySequence(indexMarker).x_marker = x_marker
 
                     ArraySequence(indexMarker).NameMark = NameMark
@@ -525,9 +522,7 @@ Partial Public Class FormMainDevice
         hh = Math.Truncate(ValTime) \ 60
 
         mm = Math.Truncate(ValTime) Mod 60
-        ' The \ operator first rounds its operand to Long, so the tenths are rounded and never
-        ' carry into seconds. 125.97 gives 1259.7 - 1260 = -0.3, which shows 0.
-        ssd = CInt(((ValTime * 10) - ((ValTime * 10) \ 10) * 10))
+        ssd = CInt(Math.Truncate(ValTime * 10) Mod 10)
         LabelTime.Text = Format(hh, "0#") & ":" & Format(mm, "0#") & ":" & (ssd).ToString
         My.Application.DoEvents()
     End Sub

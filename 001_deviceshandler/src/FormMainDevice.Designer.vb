@@ -164,7 +164,7 @@ Partial Class FormMainDevice
         Me.LabelTime.ForeColor = System.Drawing.Color.Aquamarine
         Me.LabelTime.Location = New System.Drawing.Point(772, 400)
         Me.LabelTime.Name = "LabelTime"
-        Me.LabelTime.Size = New System.Drawing.Size(T1_CORNICE_LEFT, 31)
+        Me.LabelTime.Size = New System.Drawing.Size(T1_CORNICE_LEFT, 34)
         Me.LabelTime.TabIndex = 92
         Me.LabelTime.Text = "00:00:0"
         Me.LabelTime.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -176,7 +176,7 @@ Partial Class FormMainDevice
         Me.LabelNDevice.ForeColor = System.Drawing.Color.White
         Me.LabelNDevice.Location = New System.Drawing.Point(497, T3_CONTENT_LEFT)
         Me.LabelNDevice.Name = "LabelNDevice"
-        Me.LabelNDevice.Size = New System.Drawing.Size(15, 23)
+        Me.LabelNDevice.Size = New System.Drawing.Size(15, 28)
         Me.LabelNDevice.TabIndex = 92
         Me.LabelNDevice.Text = "3"
         Me.LabelNDevice.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -237,11 +237,12 @@ Public Class DevicesTests
                         Fire(main, "PictureBoxContent_Click", Ctl(main, "PictureBoxContent2"), EventArgs.Empty)
                         CType(Ctl(main, "ButtonPlayPause"), Button).PerformClick()
                         Wait(1300)
+                        Dim tenths = Math.Round(CDbl(Field(main, "CurrentPositionPlayerSet")) * 10)
                         Fire(main, "PictureBoxContent_Click", Ctl(main, "PictureBoxContent3"), EventArgs.Empty)
                         CType(Ctl(main, "ButtonPlayPause"), Button).PerformClick()
                         Click(main, "ButtonRecFlash")
                         Assert.False(Field(main, "RecPressed"))
-                        Assert.Equal("Tablet/page2.png:0,Tablet/page3.png:10",
+                        Assert.Equal("Tablet/page2.png:0,Tablet/page3.png:" & tenths,
                                      Query("SELECT group_concat(item) FROM (SELECT FileName || ':' || TimeFromStart AS item FROM devicesequence WHERE IdSong=1 AND DeviceNum=1 ORDER BY CodeFileName)"))
                         Assert.Single(main.Controls.Find("MarkPicture0", False))
                     End Sub)
@@ -265,6 +266,27 @@ Public Class DevicesTests
                         Fire(main, "Mark_MouseClick", Ctl(main, "MarkPicture1"), New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0))
                         Assert.Equal(0L, Query("SELECT count(*) FROM devicesequence WHERE CodeFileName='S0001T103'"))
                         Assert.Empty(main.Controls.Find("MarkPicture1", False))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MarkerCannotBeDraggedPastTheNextOne()
+        Run("", "", Sub(main)
+                        Dim mark = Ctl(main, "MarkPicture0")
+                        Dim left = mark.Left
+                        Cursor.Position = mark.PointToScreen(New Point(2, 2))
+                        Fire(main, "Mark_MouseClick", mark, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+                        Cursor.Position = mark.PointToScreen(New Point(202, 2))
+                        Fire(main, "Mark_MouseMove", mark, New MouseEventArgs(MouseButtons.Left, 0, 202, 2, 0))
+                        Assert.Equal(left, mark.Left)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MarkerTimeShowsWholeTenths()
+        Run("", "", Sub(main)
+                        Fire(main, "SetLabetTime", 4.98)
+                        Assert.Equal("00:04:9", Ctl(main, "LabelTime").Text)
                     End Sub)
     End Sub
 
