@@ -44,6 +44,8 @@ Partial Public Class FormMainMidi
                             Exit For
                         End If
                     Next
+                    indicePL = SearchIndexPList(pathProject, nameProject, PPlist_name_old)
+                    NumSong = fillIndexSong(pathProject, nameProject, indicePL, arrayIndexSong)
                     MsgBoxPointer = "PList whithout songs" : MsgBoxLook = "Ok"
                     FormMsgMidi.ShowDialog()
                     Exit Sub
@@ -225,7 +227,7 @@ Partial Public Class FormMainMidi
                     Dim xTimeSong As Double = IIf(RadioButtonA1.Checked = True, TimeSong1, TimeSong2)
                     ' This is the inverse of the posFloat formula. With the numbers above, xPos
                     ' 115 gives (115 - 15) * 200 / 400 = 50.
-                    positionT = (xPos + xWidth) * xTimeSong / ProgressBarPL1.Width
+                    Dim newT As Double = (xPos + xWidth) * xTimeSong / ProgressBarPL1.Width
 
                     ' A marker may only move strictly between its neighbours, which keeps
                     ' arrayMidiCode ordered by time. The marker at index 0 never moves, because
@@ -234,18 +236,19 @@ Partial Public Class FormMainMidi
                     Dim MarkerOk As Boolean = False
                     If indexM > 0 Then
                         If indexM < UBound(arrayMidiCode) Then
-                            If positionT * 10 > CDbl(arrayMidiCode(indexM - 1).TimeFromStart) And _
-                               positionT * 10 < CDbl(arrayMidiCode(indexM + 1).TimeFromStart) Then
+                            If newT * 10 > CDbl(arrayMidiCode(indexM - 1).TimeFromStart) And _
+                               newT * 10 < CDbl(arrayMidiCode(indexM + 1).TimeFromStart) Then
                                 MarkerOk = True
                             End If
                         Else
-                            If positionT * 10 > CDbl(arrayMidiCode(indexM - 1).TimeFromStart) Then
+                            If newT * 10 > CDbl(arrayMidiCode(indexM - 1).TimeFromStart) Then
                                 MarkerOk = True
                             End If
                         End If
                     End If
 
                     If MarkerOk Then
+                        positionT = newT
                         Me.Controls.Item(IndexDragMarker).Left = xPos
                         SetLabetTime(positionT)
                         arrayMidiCode(indexM).posFloat = -xWidth + positionT * ProgressBarPL1.Width / xTimeSong

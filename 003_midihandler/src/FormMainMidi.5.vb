@@ -132,6 +132,7 @@ Partial Public Class FormMainMidi
                             ' The id is padded to seven digits, e.g. id 42 gives "M0000042.MDF".
                             MidiFile = "M" & Format(PublicMidi.idSongPublic, "000000#") & ".MDF"
                             UpdateMidi(PublicMidi.pathProject, PublicMidi.nameProject, PublicMidi.idSongPublic, True, MidiFile)
+                            UpdateMDF()
                             fill_MidiCode(PublicMidi.pathProject, PublicMidi.nameProject)
                             markerCreate()
                             store_corrispondenze()
@@ -345,23 +346,20 @@ Partial Public Class FormMainMidi
         AxWindowsMediaPlayer2.settings.volume = IIf(ButtonAudio2.ForeColor = Color.Lime, MAX_N_SONG_NOTEXISTING, 0)
         Samm = 0
         Dim frameCode As String
-        ' "--" marks no song; position comes from player 1 whenever song 1 is set, otherwise from
-        ' player 2, and stays 0 when neither is set.
-        If (Song1ToPlay <> "--" And Song2ToPlay <> "--") Or (Song1ToPlay <> "--" And Song2ToPlay = "--") Then
+        ' "--" marks no song; position comes from the player that start_play started: player 1
+        ' when song 1 is set and chosen (or alone), otherwise player 2, and stays 0 when neither is set.
+        If (Song1ToPlay <> "--" And Song2ToPlay <> "--" And RadioButtonA1.Checked) Or (Song1ToPlay <> "--" And Song2ToPlay = "--") Then
             Samm = AxWindowsMediaPlayer1.Ctlcontrols.currentPosition
-        ElseIf (Song1ToPlay = "--" And Song2ToPlay <> "--") Then
+        ElseIf Song2ToPlay <> "--" Then
             Samm = AxWindowsMediaPlayer2.Ctlcontrols.currentPosition
         End If
         CurrentPositionPlayerSet = CInt(Samm)
         ' Tenths of a second, not hundredths: 12.34 s gives 123.4.
         sec_100 = Samm * 10
 
-        Sl = Format(Samm \ 60, "0#")
-        ' Samm Mod 60 keeps the fraction, so a remainder of 59.5 or more formats as "60", which
-        ' the next line turns into "00".
-        SlIndex2 = Format((Samm Mod 60), "0#")
+        Sl = Format(Int(Samm) \ 60, "0#")
+        SlIndex2 = Format((Int(Samm) Mod 60), "0#")
         Mi = ((Samm) - (Int((Samm)))) * 10
-        If SlIndex2 = "60" Then SlIndex2 = "00"
         ' Example: 125.37 s shows "02:05:3", with minutes, seconds and tenths.
         LabelTime.Text = Sl + ":" + SlIndex2 + ":" + Int((Mi)).ToString
         If TotalTime > 0 Then
@@ -402,7 +400,7 @@ Partial Public Class FormMainMidi
                 If Not (IsNothing(arrayMidiCode)) Then
                     ' A sequence is written only with more than one entry, so a recording holding
                     ' just the first code is not saved.
-                    If UBound(arrayMidiCode) > 0 Then WriteMidiSequence(PublicMidi.pathProject, PublicMidi.nameProject)
+                    If UBound(arrayMidiCode) > 0 Then WriteMidiSequence(PublicMidi.pathProject, PublicMidi.nameProject) : UpdateMDF()
                 End If
                 StopFlash()
                 outLabelWarning(LabelWarning, True, REC_END, True, 2000, False)

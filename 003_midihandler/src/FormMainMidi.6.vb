@@ -28,8 +28,7 @@ Partial Public Class FormMainMidi
                 End If
                 ChannelNumber = arrayINI_MIDI(indexModule).Substring(0, arrayINI_MIDI(indexModule).IndexOfAny("-"))
                 LabelN_channel.Text = ChannelNumber.ToString
-                ' The module name keeps the whole text after the first dash, suffix included.
-                ModuleName = arrayINI_MIDI(indexModule).Substring(arrayINI_MIDI(indexModule).IndexOfAny("-") + 1)
+                ModuleName = LabelModuleName.Text
             End If
         Else
             arrayINI_MIDI = Nothing
@@ -303,12 +302,9 @@ Partial Public Class FormMainMidi
         TimeRealSeconds = X_PosBar * TotMinutes / ProgressBarXsize
         Dim minuti As String
         Dim secondi As String
-        minuti = Format((CurrentPositionPlayerSet \ 60), "0#")
-        secondi = Format((CurrentPositionPlayerSet Mod 60), "0#")
+        minuti = Format((Int(TimeRealSeconds) \ 60), "0#")
+        secondi = Format((Int(TimeRealSeconds) Mod 60), "0#")
         TimeSeconds = (TimeRealSeconds - Int(TimeRealSeconds)) * 10
-        ' Format rounds the remainder rather than truncating it, so 59.7 seconds prints as "60".
-        ' The minutes are not carried, so the seconds field is reset to "00".
-        If secondi = "60" Then secondi = "00"
         LabelTime.Text = minuti & ":" & secondi & ":" & Int(TimeSeconds)
 
         If Not IsNothing(arrayMidiCode) Then
@@ -550,9 +546,9 @@ Partial Public Class FormMainMidi
         Dim csSong As Int32
         MinutesSong = Math.Truncate(ValTime) \ 60
         SecondsSong = Math.Truncate(ValTime) Mod 60
-        ' Keeps only the tenths digit. For 83.4 s this gives 834 - 830 = 4, and the label reads
+        ' Keeps only the tenths digit. For 83.4 s this gives 834 Mod 10 = 4, and the label reads
         ' "01:23:4".
-        csSong = ValTime * 10 - ((ValTime * 10) \ 10) * 10
+        csSong = Math.Truncate(ValTime * 10) Mod 10
         LabelTime.Text = Format(MinutesSong, "0#") & ":" & Format(SecondsSong, "0#") & ":" & csSong.ToString
     End Sub
 

@@ -176,7 +176,16 @@ Partial Public Class FormMainMidi
     Private Sub ProgressBarPL1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ProgressBarPL1.MouseClick
         If RecPressed Then Exit Sub
         SetAllPosition(e.X)
-        If PlayPressed Then start_play()
+        If PlayPressed Then
+            start_play()
+            ' As at play start, indexMIDI is the last code whose time has passed.
+            If Not IsNothing(arrayMidiCode) Then
+                indexMIDI = UBound(arrayMidiCode)
+                Do While indexMIDI >= 0 AndAlso CurrentPositionPlayerSet * 10 < arrayMidiCode(indexMIDI).TimeFromStart
+                    indexMIDI -= 1
+                Loop
+            End If
+        End If
     End Sub
 
     ''' <summary>

@@ -221,12 +221,12 @@ Partial Public Class FormMainMidi
     Dim HeightSetModule As Short = Nothing
 
     ''' <summary>
-    ''' These are fixed starting bounds in pixels: left 600, top 523, width 89, height 18.
+    ''' The Store button's own bounds in the designer: left 593, top 493, width 53, height 20.
     ''' </summary>
-    Dim LeftStore As Short = 600
-    Dim TopStore As Short = 523
-    Dim WidthStore As Short = 89
-    Dim HeightStore As Short = 18
+    Dim LeftStore As Short = 593
+    Dim TopStore As Short = 493
+    Dim WidthStore As Short = 53
+    Dim HeightStore As Short = 20
 
     Dim LeftPrevSong As Short = Nothing
     Dim TopPrevSong As Short = Nothing

@@ -101,6 +101,10 @@ Public Class MidiTests
         CType(f.Controls.Find(button, True)(0), Button).PerformClick()
     End Sub
 
+    Private Function Player(n As Integer) As AxWMPLib.AxWindowsMediaPlayer
+        Return CType(Ctl("AxWindowsMediaPlayer" & n), AxWMPLib.AxWindowsMediaPlayer)
+    End Function
+
     Private Function Rows(Optional channel As Integer = 1) As String
         Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & proj & "Sample.db;Version=3;")
             conn.Open()
@@ -116,6 +120,7 @@ Public Class MidiTests
         Assert.Equal("First Song", Ctl("LabelSongName").Text)
         Assert.Equal("Rehearsal", Ctl("LabelPlayList").Text)
         Assert.Equal("Keys", Ctl("LabelModuleName").Text)
+        Assert.Equal("Keys", Field("ModuleName"))
         Assert.Equal(2, Ctl("PanelListModules").Controls.Count)
         Assert.Equal("Connected", Ctl("LabelConnect").Text)
         Assert.Equal("C010", Ctl("txtCodeMidi").Text)
@@ -179,10 +184,12 @@ Public Class MidiTests
     End Sub
 
     <Fact>
-    Public Sub AudioTwoIsChosen()
+    Public Sub AudioTwoIsChosenAndPlayed()
         Run("ButtonAudio2_MouseClick", Ctl("ButtonAudio2"), Click())
         Assert.True(CType(Ctl("RadioButtonA2"), RadioButton).Checked)
         Assert.Equal("AUDIO 2", Ctl("LabelAudio12").Text)
+        Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
+        Assert.True(WaitFor(Function() Ctl("LabelTime").Text.StartsWith("00:01"), 3))
     End Sub
 
     <Fact>
@@ -190,6 +197,22 @@ Public Class MidiTests
         Run("lblPlist_Click", Ctl("Encore"), Click())
         Assert.Equal("Encore", Ctl("LabelPlayList").Text)
         Assert.Equal("Other Song", Ctl("LabelSongName").Text)
+    End Sub
+
+    <Fact>
+    Public Sub EmptyPlaylistKeepsTheCurrentOne()
+        Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & proj & "Sample.db;Version=3;")
+            conn.Open()
+            Dim cmd = conn.CreateCommand()
+            cmd.CommandText = "INSERT INTO plist (idPLIST, PListName) VALUES (3, 'Empty')"
+            cmd.ExecuteNonQuery()
+        End Using
+        Run("init_menu")
+        Answer(Sub(f) Press(f, "ButtonOk"))
+        Run("lblPlist_Click", Ctl("Empty"), Click())
+        Run("btnNextSong_MouseClick", Nothing, Click())
+        Assert.Equal("Rehearsal", Ctl("LabelPlayList").Text)
+        Assert.Equal("Second Song", Ctl("LabelSongName").Text)
     End Sub
 
     <Fact>
@@ -220,6 +243,42 @@ Public Class MidiTests
     End Sub
 
     <Fact>
+    Public Sub ClockShowsWholeSecondsAndTenths()
+        Run("ProgressBarPL1_MouseClick", Nothing, Click(CInt(Field("ProgressBarXsize") * 9.95 / 12)))
+        Assert.Equal("00:09:9", Ctl("LabelTime").Text)
+        Player(1).Ctlcontrols.currentPosition = 3.6
+        Run("TimerPlaySong_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal("00:03:6", Ctl("LabelTime").Text)
+        Run("SetLabetTime", 3.98)
+        Assert.Equal("00:03:9", Ctl("LabelTime").Text)
+    End Sub
+
+    <Fact>
+    Public Sub SeekWhilePlayingSendsTheCuesAfterTheNewPosition()
+        Run("ProgressBarPL1_MouseClick", Nothing, Click(CInt(Field("ProgressBarXsize") * 6.5 / 12)))
+        Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
+        WaitFor(Function() False, 0.3)
+        Run("ProgressBarPL1_MouseClick", Nothing, Click(CInt(Field("ProgressBarXsize") * 2.5 / 12)))
+        dev.Log = ""
+        Assert.True(WaitFor(Function() dev.Log.Contains("C0 20"), 2))
+    End Sub
+
+    <Fact>
+    Public Sub RecordingEndedByTheSongsEndRebuildsTheMdf()
+        Answer(Sub(f) Press(f, "ButtonYes"))
+        Run("ButtonRecFlash_MouseClick", Nothing, Click())
+        Ctl("txtCodeMidi").Text = "C005"
+        Run("Store_Click", Nothing, EventArgs.Empty)
+        Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
+        Player(1).Ctlcontrols.currentPosition = 11.5
+        WaitFor(Function() False, 0.2)
+        Ctl("txtCodeMidi").Text = "C007"
+        Run("Store_Click", Nothing, EventArgs.Empty)
+        Assert.True(WaitFor(Function() Not Field("RecPressed"), 3))
+        Assert.Contains("C007", File.ReadAllText(proj & "Midi/M0000001.MDF"))
+    End Sub
+
+    <Fact>
     Public Sub RecordingIsSavedToTheDatabaseAndTheMdfFile()
         Answer(Sub(f) Press(f, "ButtonYes"))
         Run("ButtonRecFlash_MouseClick", Nothing, Click())
@@ -241,6 +300,7 @@ Public Class MidiTests
         Ctl("TextBoxCodeName").Text = "Bright"
         Run("Store_Click", Nothing, EventArgs.Empty)
         Assert.StartsWith("C011@0 C020@30", Rows())
+        Assert.Contains("C011", File.ReadAllText(proj & "Midi/M0000001.MDF"))
         Assert.Contains("11-Bright", File.ReadAllLines(data & "Keys.txt"))
     End Sub
 
@@ -261,6 +321,17 @@ Public Class MidiTests
         Answer(Sub(f) Press(f, "ButtonYes"))
         Run("Mark_MouseClick", Ctl("MarkPicture0"), Click(0, MouseButtons.Right))
         Assert.Equal("C010@0 C030@60 C040@90", Rows())
+    End Sub
+
+    <Fact>
+    Public Sub MarkerDraggedPastItsNeighbourKeepsItsTime()
+        Dim mark = Ctl("MarkPicture0")
+        Cursor.Position = mark.PointToScreen(New Drawing.Point(1, 1))
+        Run("Mark_MouseClick", mark, Click())
+        Cursor.Position = mark.PointToScreen(New Drawing.Point(1 + CInt(Field("ProgressBarXsize") * 5.8 / 12), 1))
+        Run("Mark_MouseMove", mark, Click())
+        Run("Mark_MouseUp", mark, Click())
+        Assert.StartsWith("C010@0 C020@30 ", Rows())
     End Sub
 
     <Fact>
