@@ -105,6 +105,19 @@ Public Class MidiTests
         Return CType(Ctl("AxWindowsMediaPlayer" & n), AxWMPLib.AxWindowsMediaPlayer)
     End Function
 
+    ''' <summary>REC, C005 stored at the start, play, pass time, then C007 stored.</summary>
+    Private Sub RecordTwoCodes(passTime As Action)
+        Answer(Sub(f) Press(f, "ButtonYes"))
+        Run("ButtonRecFlash_MouseClick", Nothing, Click())
+        Ctl("txtCodeMidi").Text = "C005"
+        Run("Store_Click", Nothing, EventArgs.Empty)
+        Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
+        passTime()
+        WaitFor(Function() False, 0.2)
+        Ctl("txtCodeMidi").Text = "C007"
+        Run("Store_Click", Nothing, EventArgs.Empty)
+    End Sub
+
     Private Function Rows(Optional channel As Integer = 1) As String
         Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & proj & "Sample.db;Version=3;")
             conn.Open()
@@ -265,29 +278,14 @@ Public Class MidiTests
 
     <Fact>
     Public Sub RecordingEndedByTheSongsEndRebuildsTheMdf()
-        Answer(Sub(f) Press(f, "ButtonYes"))
-        Run("ButtonRecFlash_MouseClick", Nothing, Click())
-        Ctl("txtCodeMidi").Text = "C005"
-        Run("Store_Click", Nothing, EventArgs.Empty)
-        Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
-        Player(1).Ctlcontrols.currentPosition = 11.5
-        WaitFor(Function() False, 0.2)
-        Ctl("txtCodeMidi").Text = "C007"
-        Run("Store_Click", Nothing, EventArgs.Empty)
+        RecordTwoCodes(Sub() Player(1).Ctlcontrols.currentPosition = 11.5)
         Assert.True(WaitFor(Function() Not Field("RecPressed"), 3))
         Assert.Contains("C007", File.ReadAllText(proj & "Midi/M0000001.MDF"))
     End Sub
 
     <Fact>
     Public Sub RecordingIsSavedToTheDatabaseAndTheMdfFile()
-        Answer(Sub(f) Press(f, "ButtonYes"))
-        Run("ButtonRecFlash_MouseClick", Nothing, Click())
-        Ctl("txtCodeMidi").Text = "C005"
-        Run("Store_Click", Nothing, EventArgs.Empty)
-        Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
-        WaitFor(Function() False, 1.5)
-        Ctl("txtCodeMidi").Text = "C007"
-        Run("Store_Click", Nothing, EventArgs.Empty)
+        RecordTwoCodes(Sub() WaitFor(Function() False, 1.3))
         Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
         Run("ButtonRecFlash_MouseClick", Nothing, Click())
         Assert.Matches("^C005@0 C007@1\d$", Rows())
