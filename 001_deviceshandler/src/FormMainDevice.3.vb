@@ -348,9 +348,9 @@ Partial Public Class FormMainDevice
         fillTotTime = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
         ' Same scaling in seconds: X 250 on a 500 px bar of a 200 s song gives 100 s.
         CurrentPositionPlayerSet = (X_PosBar * fillTotTime) / ProgressBarXsize
-        ' For 100.37 s: CLng(100.37) \ 60 gives "01", Fix(100.37) Mod 60 gives "40", and the
+        ' For 100.37 s: Fix(100.37) \ 60 gives "01", Fix(100.37) Mod 60 gives "40", and the
         ' tenths field gives 3, so the label reads "01:40:3".
-        MinSecond = Format(CLng(CurrentPositionPlayerSet) \ 60, "0#")
+        MinSecond = Format(Fix(CurrentPositionPlayerSet) \ 60, "0#")
         DiffSecond = Format(Fix(CurrentPositionPlayerSet) Mod 60, "0#")
         FairDecSecond = (CurrentPositionPlayerSet - Int(CurrentPositionPlayerSet)) * 10
         If DiffSecond = "60" Then DiffSecond = "00"

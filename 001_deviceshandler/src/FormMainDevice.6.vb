@@ -106,6 +106,11 @@ Partial Public Class FormMainDevice
         End If
     End Sub
 
+    Private Sub FormMainDevice_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+        ' Space already toggled play on KeyPress: the focused button must not click on its release.
+        e.Handled = (e.KeyCode = Keys.Space)
+    End Sub
+
     ''' <summary>
     ''' Space on the main form or on the video window: play or pause.
     ''' </summary>

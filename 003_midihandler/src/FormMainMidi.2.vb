@@ -100,6 +100,11 @@ Partial Public Class FormMainMidi
 
     End Sub
 
+    Private Sub FormMainMidi_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp
+        ' Space already toggled play on KeyPress: the focused button must not click on its release.
+        e.Handled = (e.KeyCode = Keys.Space And InCodeName = False)
+    End Sub
+
 #End Region
 
 End Class

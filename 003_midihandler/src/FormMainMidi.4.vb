@@ -252,7 +252,6 @@ Partial Public Class FormMainMidi
                         Me.Controls.Item(IndexDragMarker).Left = xPos
                         SetLabetTime(positionT)
                         arrayMidiCode(indexM).posFloat = -xWidth + positionT * ProgressBarPL1.Width / xTimeSong
-                        WriteMDF_OK = True
                     End If
                 End If
             Catch ex As Exception
@@ -274,6 +273,7 @@ Partial Public Class FormMainMidi
                 .TimeFromStart = Math.Round(positionT * 10, 0)
                 UpdateRecordDeviceSequence(pathProject, nameProject, .idMidi, CDbl(positionT * 10), CInt(.X_marker))
             End With
+            WriteMDF_OK = True
             dragMarker = False
             markerErrorCreate()
         End If

@@ -509,7 +509,7 @@ Partial Public Class FormMainPreview
 
         '-------------------------------
 
-        Sm1 = Format((CurrentPositionPlayerSet \ 60), "0#")
+        Sm1 = Format((Math.Truncate(CurrentPositionPlayerSet) \ 60), "0#")
 
         Sd1 = Math.Truncate(CurrentPositionPlayerSet) Mod 60
         Sd2 = Format((Sd1), "0#")

@@ -200,6 +200,14 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
+    Public Sub SeekLateInAMinuteShowsThatMinute()
+        Run("", "UPDATE songs SET NsecTimeSong1=100 WHERE id=1", Sub(main)
+                                                                   Click(main, "ProgressBarPL1", x:=CInt(Field(main, "ProgressBarXsize") * 59.8 / 100))
+                                                                   Assert.StartsWith("00:59:", Ctl(main, "LabelTime").Text)
+                                                               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job6_ScrollPastTheFirstPageAndClickAThumbnail()
         Run("", "INSERT INTO devicedata (IdSong, DeviceType, DeviceNum, CodeFileName, FileName) VALUES (1, 'T', 1, 'S0001T1004', 'Tablet/page1.png')",
             Sub(main)
@@ -212,6 +220,17 @@ Public Class DevicesTests
                 Assert.True(Window("FormTablet").Visible)
                 Assert.Equal(Green, TabletColour())
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SpaceTogglesPlayOnceWhileAButtonHasTheFocus()
+        Run("", "", Sub(main)
+                        Dim play = Ctl(main, "ButtonPlayPause")
+                        play.Focus()
+                        Fire(main, "FormMainDevice_KeyPress", main, New KeyPressEventArgs(" "c))
+                        Fire(play, "WndProc", Message.Create(play.Handle, &H101, New IntPtr(Keys.Space), IntPtr.Zero))
+                        Assert.True(Field(main, "PlayPressed"))
+                    End Sub)
     End Sub
 
     <Fact>

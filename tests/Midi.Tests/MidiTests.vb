@@ -333,6 +333,30 @@ Public Class MidiTests
     End Sub
 
     <Fact>
+    Public Sub MarkerDragHeldBeforeReleaseRebuildsTheMdfFromTheSavedTime()
+        Dim mark = Ctl("MarkPicture2")
+        Cursor.Position = mark.PointToScreen(New Drawing.Point(1, 1))
+        Run("Mark_MouseClick", mark, Click())
+        Cursor.Position = mark.PointToScreen(New Drawing.Point(1 - CInt(Field("ProgressBarXsize") * 0.9 / 12), 1))
+        Run("Mark_MouseMove", mark, Click())
+        WaitFor(Function() False, 1.5)
+        Run("Mark_MouseUp", mark, Click())
+        Dim saved As String = Rows().Split(" "c)(3).Split("@"c)(1)
+        Assert.NotEqual("90", saved)
+        Assert.True(WaitFor(Function() String.Join(" ", File.ReadAllLines(proj & "Midi/M0000001.MDF")).Contains("C040 " & saved & " "), 3))
+    End Sub
+
+    <Fact>
+    Public Sub SpaceTogglesPlayOnceWhileAButtonHasTheFocus()
+        Dim play = Ctl("btnPlayPause")
+        play.Focus()
+        Run("FormMainMidi_KeyPress", form, New KeyPressEventArgs(" "c))
+        Dim keyUp As Message = Message.Create(play.Handle, &H101, New IntPtr(Keys.Space), IntPtr.Zero)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(play, {keyUp})
+        Assert.True(Field("PlayPressed"))
+    End Sub
+
+    <Fact>
     Public Sub DebugTraceShowsFramesAndAPickedLineIsSentByHand()
         Run("ButtonStopScan_Click", Nothing, EventArgs.Empty)
         Run("ButtonTraceTimer_Click", Nothing, EventArgs.Empty)

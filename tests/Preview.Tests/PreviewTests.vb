@@ -196,6 +196,14 @@ Public Class PreviewTests
     End Sub
 
     <Fact>
+    Public Sub SeekLateInAMinuteShowsThatMinute()
+        Start()
+        GetType(FormMainPreview).GetField("TimeSong1", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, 100.0)
+        Seek(59.8 / 100)
+        Assert.StartsWith("00:59:", Ctl(Of Label)("LabelTime").Text)
+    End Sub
+
+    <Fact>
     Public Sub ChoosingAPlaylistLoadsItsFirstSong()
         Start()
         Raise(Ctl(Of Panel)("PanelPList").Controls("Encore"), "OnMouseDown")
