@@ -243,6 +243,7 @@ Public Class ClassPMS_Support
 
         gr.Dispose()
         bm.Dispose()
+        ban_font.Dispose()
     End Sub
 
     ''' <summary>
@@ -297,14 +298,17 @@ Public Class ClassPMS_Support
     End Sub
 
     ''' <summary>
-    ''' Every call adds the file to the shared collection, and the label's font is built from its
-    ''' Families(0). Errors show a message box instead of being thrown.
+    ''' Every call adds the file to the shared collection, and the label's font is built from the
+    ''' family of that file, found by its name. Errors show a message box instead of being thrown.
     ''' </summary>
     Public Sub SetFont(ByVal FontFIleName As String, ByRef LabelName As Label, ByVal LabelSize As Single, ByVal LabelStyle As FontStyle)
         If My.Computer.FileSystem.FileExists(FontFIleName) Then
             Try
                 pfc.AddFontFile(FontFIleName)
-                LabelName.Font = New Font(pfc.Families(0), LabelSize, LabelStyle)
+                Dim added As New PrivateFontCollection
+                added.AddFontFile(FontFIleName)
+                LabelName.Font = New Font(Array.Find(pfc.Families, Function(f) f.Name = added.Families(0).Name), LabelSize, LabelStyle)
+                added.Dispose()
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
@@ -350,12 +354,12 @@ Public Class ClassPMS_Support
 
             objConn.Close()
         Catch ex As Exception
+            objConn.Close()
             nr = -1
         End Try
 
-        ' The Short count is converted to Boolean here: no match gives False, while one or more
-        ' matches and the error value -1 both give True.
-        Return (nr)
+        ' Only one or more matches give True: no match and the error value -1 both give False.
+        Return (nr > 0)
 
     End Function
 
@@ -426,6 +430,7 @@ Public Class ClassPMS_Support
                 StructureSong.AccentSample = objReader("AccentSample")
                 StructureSong.NumBeat = objReader("NumBeat")
                 StructureSong.DenBeat = objReader("DenBeat")
+                StructureSong.BPM = objReader("BPM")
                 nr = nr + 1
             Loop
 
@@ -455,16 +460,19 @@ Public Class ClassPMS_Support
         connectionString = "Data Source=" & PathP & NameP & ";Version=3;"
         objConn = New SQLiteConnection(connectionString)
         objConn.Open()
-        objCommand = objConn.CreateCommand
-        objCommand.CommandText = "SELECT * FROM plist"
-        objReader = objCommand.ExecuteReader()
-        Do While objReader.Read()
-            name = objReader("PListName")
-            ReDim Preserve ArrayInternal(nr)
-            ArrayInternal(nr) = objReader("PListName")
-            nr = nr + 1
-        Loop
-        objConn.Close()
+        Try
+            objCommand = objConn.CreateCommand
+            objCommand.CommandText = "SELECT * FROM plist"
+            objReader = objCommand.ExecuteReader()
+            Do While objReader.Read()
+                name = objReader("PListName")
+                ReDim Preserve ArrayInternal(nr)
+                ArrayInternal(nr) = objReader("PListName")
+                nr = nr + 1
+            Loop
+        Finally
+            objConn.Close()
+        End Try
         Return (nr)
     End Function
 

@@ -22,10 +22,10 @@ Public Class LibTests
                 "NsecTimeSong2", "Midi", "MidiFileName", "Loop", "NLoop", "ContinueNextSong", "NsecPause", "Author",
                 "Genre", "Album", "CoverPage", "CoverPage1Visible", "CoverPage2Visible", "CoverPage3Visible",
                 "SongSequence", "AutomationManual1", "AutomationManual2", "AutomationManual3", "TypeDevice1",
-                "TypeDevice2", "TypeDevice3", "PrimarySample", "AccentSample", "NumBeat", "DenBeat"}
+                "TypeDevice2", "TypeDevice3", "PrimarySample", "AccentSample", "NumBeat", "DenBeat", "BPM"}
             Dim values() As Object = {"1", "2", "Intro", 1, "intro.wav", 128, 4000, 95, 0, "", 0, 0,
                 0, 1, "intro.MDF", 1, 3, 0, 5, "Band", "Rock", "First", "cover.png", 1, 0, 0,
-                2, 1, 0, 1, "T", "I", "V", 0, 0, 4, 4}
+                2, 1, 0, 1, "T", "I", "V", 0, 0, 4, 4, 96}
             Exec(conn, "INSERT INTO songs (" & String.Join(",", columns) & ") VALUES (@" & String.Join(",@", columns) & ")", values)
         End Using
     End Sub
@@ -57,6 +57,7 @@ Public Class LibTests
         Assert.False(song.AutomationManual2)
         Assert.Equal("V", song.TypeDevice3)
         Assert.Equal(4, song.DenBeat)
+        Assert.Equal(96, song.BPM)
     End Sub
 
     <Fact>
@@ -66,7 +67,7 @@ Public Class LibTests
         Assert.Equal(-5, id)
         Dim song As ClassPMS_Support.BlockSong
         Assert.Equal(0, support.fill_all_items_of_song(folder, DB, 42, song))
-        Assert.True(support.search_id_song(folder, "missing.db", "1", "2", id), "an error counts as found (-1)")
+        Assert.False(support.search_id_song(folder, "missing.db", "1", "2", id), "an error is no match")
         Assert.Equal(-1, support.fill_all_items_of_song(folder, "missing.db", 1, song))
     End Sub
 
@@ -75,6 +76,15 @@ Public Class LibTests
         Dim names() As String = Nothing
         Assert.Equal(2, support.fillPListName(folder, DB, names))
         Assert.Equal({"Rock", "Empty"}, names)
+    End Sub
+
+    <Fact>
+    Public Sub SetFontGivesTheLabelTheFamilyOfTheFileJustGiven()
+        Dim label As New System.Windows.Forms.Label
+        support.SetFont("/usr/share/fonts/truetype/liberation/LiberationSans-Regular.ttf", label, 20, System.Drawing.FontStyle.Bold)
+        Assert.Equal("Liberation Sans", label.Font.Name)
+        support.SetFont("/usr/share/fonts/truetype/liberation/LiberationSerif-Regular.ttf", label, 20, System.Drawing.FontStyle.Bold)
+        Assert.Equal("Liberation Serif", label.Font.Name)
     End Sub
 
     <Fact>
