@@ -55,8 +55,8 @@ Partial Public Class FormMainMidi
             Me.btnPlayPause.PerformClick()
         End If
 
-        ' Nudging is blocked once positionT reaches 0, for "+" too, so "-" from 0.1 stops at 0.0.
-        If (e.KeyChar = "-" Or e.KeyChar = "+") And Me.positionT > 0 Then
+        ' Nudging needs a clicked marker; "-" stops at 0.0, and "+" moves a marker on from 0.0.
+        If (e.KeyChar = "-" And Me.positionT > 0) Or (e.KeyChar = "+" And ClickMarker) Then
             WriteMDF_OK = True
             Me.dragMarker = False
             Dim delta As Double

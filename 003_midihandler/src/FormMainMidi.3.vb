@@ -141,7 +141,7 @@ Partial Public Class FormMainMidi
 
             If FormEditMidiSetup.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-                arrayINI_MIDI(indexArrayMIDI) = midiChannelNumberGen & "-" & midiModuleNameGen & "-" & IIf(midiModuleSequenceGen = True, "S", "N")
+                arrayINI_MIDI(indexArrayMIDI) = midiChannelNumberGen & "-" & midiModuleNameGen & "-" & IIf(midiModuleSequenceGen = True, "S", "R")
                 IO.File.WriteAllLines(ListModules, arrayINI_MIDI)
 
                 LabelModuleName.Text = midiModuleNameGen

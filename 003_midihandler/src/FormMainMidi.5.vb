@@ -270,7 +270,7 @@ Partial Public Class FormMainMidi
                     For i As Int16 = 0 To UBound(arrayCorrispondenze)
                         If arrayCorrispondenze(i).Length > 3 Then
                             codiceDaTrovare = arrayCorrispondenze(i).Substring(0, 2)
-                            If codiceDaTrovare = txtCodeMidi.Text.Substring(2, 2) Then
+                            If codiceDaTrovare = txtCodeMidi.Text.Substring(2, 2).ToUpper Then
                                 TextBoxCodeName.Text = arrayCorrispondenze(i).Substring(3)
                                 IndexTrovato = True
                                 Exit For
@@ -363,8 +363,9 @@ Partial Public Class FormMainMidi
         ' Example: 125.37 s shows "02:05:3", with minutes, seconds and tenths.
         LabelTime.Text = Sl + ":" + SlIndex2 + ":" + Int((Mi)).ToString
         If TotalTime > 0 Then
-            ' Example: Maximum 1000, 30 s into a 120 s song gives 250.
-            ProgressBarPL1.Value = CInt((Samm * ProgressBarPL1.Maximum) / TotalTime)
+            ' Example: Maximum 1000, 30 s into a 120 s song gives 250. A position past the length
+            ' fills the bar, which ends the song below.
+            ProgressBarPL1.Value = Math.Min(CInt((Samm * ProgressBarPL1.Maximum) / TotalTime), ProgressBarPL1.Maximum)
         End If
 
         ' Once the position has been above zero, a later position of zero ends playback below;

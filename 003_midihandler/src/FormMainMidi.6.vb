@@ -269,12 +269,13 @@ Partial Public Class FormMainMidi
         Next
         loopControl = contCancel
         Do While loopControl > 0
-            ' RemoveAt shifts every later index. The scan therefore restarts from the start after
-            ' each single removal, and the number of passes is the count taken above.
+            ' Dispose removes the control from Controls and shifts every later index. The scan
+            ' therefore restarts from the start after each single removal, and the number of
+            ' passes is the count taken above.
             For indexControl = 0 To Controls.Count - 1
                 If (Me.Controls.Item(indexControl).Name.Contains(control)) Then
                     Try
-                        Controls.RemoveAt(indexControl)
+                        Controls.Item(indexControl).Dispose()
                     Catch ex As Exception
                         Dim nm = Me.Controls.Item(indexControl).Name
                         Stop
@@ -415,9 +416,7 @@ Partial Public Class FormMainMidi
                 ' With a length of 4, "C27FC210" outputs "C27F" and keeps "C210". next_frame
                 ' becomes False, so the caller parses again before reading more input.
                 frameOutput = frameInput.Substring(0, lenght_code)
-                ' Replace removes every occurrence of the extracted frame from the buffer, not
-                ' only the leading one.
-                frameInput = frameInput.Replace(frameOutput, "")
+                frameInput = frameInput.Substring(lenght_code)
                 If frameInput.Length >= lenght_code Then
                     next_frame = False
                 Else
@@ -495,7 +494,7 @@ Partial Public Class FormMainMidi
             End If
             cont_check = cont_check + 1
         Loop Until (SongToPlayOk = True) Or (cont_check >= MAX_N_SONG_NOTEXISTING)
-        If cont_check < MAX_N_SONG_NOTEXISTING Then
+        If SongToPlayOk Then
             Position_no_zero = False
             PlayPressed = False
             btnPlayPause.BackgroundImage = ClassPMS.ImgByResources("PLAY", "ALL")
@@ -531,7 +530,7 @@ Partial Public Class FormMainMidi
             End If
             cont_check = cont_check + 1
         Loop Until (SongToPlayOk = True) Or (cont_check >= MAX_N_SONG_NOTEXISTING)
-        If cont_check < MAX_N_SONG_NOTEXISTING Then
+        If SongToPlayOk Then
             Position_no_zero = False
             PlayPressed = False
             btnPlayPause.BackgroundImage = ClassPMS.ImgByResources("PLAY", "ALL")
@@ -553,7 +552,7 @@ Partial Public Class FormMainMidi
     End Sub
 
     Private Sub store_corrispondenze()
-        If txtCodeMidi.Text <> "" Then
+        If txtCodeMidi.Text <> "" And txtCodeMidi.Text <> "??" Then
             ' Each module has its own mapping file. Each line is the last two characters of the
             ' code, a dash, then the name.
             Dim pathCorrispondenza As String = dirEseguibileData + "\" + LabelModuleName.Text + ".txt"
@@ -561,7 +560,7 @@ Partial Public Class FormMainMidi
             If Not My.Computer.FileSystem.FileExists(pathCorrispondenza) Then
 
                 ReDim arrayCorrispondenze(0)
-                arrayCorrispondenze(0) = txtCodeMidi.Text.Substring(2, 2) + "-" + TextBoxCodeName.Text
+                arrayCorrispondenze(0) = txtCodeMidi.Text.Substring(2, 2).ToUpper + "-" + TextBoxCodeName.Text
 
             Else
                 Dim flagSave As Boolean = False
@@ -574,7 +573,7 @@ Partial Public Class FormMainMidi
                 For indexArray = 0 To UBound(arrayCorrispondenze)
                     note = arrayCorrispondenze(indexArray).Substring(0, 2)
                     If txtCodeMidi.Text <> "??" Then
-                        If note = txtCodeMidi.Text.Substring(2, 2) Then
+                        If note = txtCodeMidi.Text.Substring(2, 2).ToUpper Then
                             arrayCorrispondenze(indexArray) = note & "-" & TextBoxCodeName.Text
                             flagSave = True
                             Exit For

@@ -46,9 +46,11 @@ Partial Public Class FormMainMidi
     End Sub
 
     Public Sub DeleteLabelPorts()
-        ' Removing index 0 until the panel is empty clears it whatever the count.
+        ' Disposing index 0 (with the font CreateLabelPorts made for it) removes it, so repeating
+        ' until the panel is empty clears it whatever the count.
         Do While PanelPorts.Controls.Count > 0
-            PanelPorts.Controls.RemoveAt(0)
+            PanelPorts.Controls(0).Font.Dispose()
+            PanelPorts.Controls(0).Dispose()
         Loop
     End Sub
 
@@ -532,7 +534,7 @@ Partial Public Class FormMainMidi
         (dirEseguibileData & "\WorkPath\MIDI\", FileIO.SearchOption.SearchTopLevelOnly, _
          "*.MDF")
 
-            If foundFile.ToUpper().Contains(NomeMidiFile) Then
+            If NomeMidiFile <> "" AndAlso foundFile.ToUpper().Contains(NomeMidiFile) Then
                 My.Computer.FileSystem.DeleteFile(dirEseguibileData & "\WorkPath\MIDI\" & NomeMidiFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
             End If
 

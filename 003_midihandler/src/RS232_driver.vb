@@ -40,7 +40,7 @@ Module RS232_driver
                     .BaudRate = Int32.Parse(baudrate)
                     .DataBits = DataBits
                     .Parity = Parity
-                    .StopBits = StopBits.One
+                    .StopBits = StopBit
                     .ReadTimeout = ReadTimeout
                     .Open()
                     ' Only "None" and "Xon/Xoff" keep DTR and RTS low; any other value raises
@@ -52,6 +52,8 @@ Module RS232_driver
                         .DtrEnable = True
                         .RtsEnable = True
                     End If
+                    ' A reopened port keeps the handler of its earlier opening, so it is added once.
+                    RemoveHandler port_rs232.DataReceived, AddressOf SerialPort_DataReceived
                     AddHandler port_rs232.DataReceived, AddressOf SerialPort_DataReceived
                     .DiscardInBuffer()
                 End If

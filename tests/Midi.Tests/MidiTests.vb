@@ -118,6 +118,15 @@ Public Class MidiTests
         Run("Store_Click", Nothing, EventArgs.Empty)
     End Sub
 
+    Private Sub Sql(text As String)
+        Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & proj & "Sample.db;Version=3;")
+            conn.Open()
+            Dim cmd = conn.CreateCommand()
+            cmd.CommandText = text
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
     Private Function Rows(Optional channel As Integer = 1) As String
         Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & proj & "Sample.db;Version=3;")
             conn.Open()
@@ -170,7 +179,7 @@ Public Class MidiTests
                    Press(f, "ButtonOk")
                End Sub)
         Run("ButtonRenModule_MouseClick", Ctl("ButtonRenModule"), Click())
-        Assert.Equal("2-Strings-N", File.ReadAllLines(proj & "Midi/ListModules.txt")(1))
+        Assert.Equal("2-Strings-R", File.ReadAllLines(proj & "Midi/ListModules.txt")(1))
 
         Answer(Sub(f) Press(f, "ButtonYes"))
         Run("ButtonDelModule_MouseClick", Ctl("ButtonDelModule"), Click())
@@ -185,6 +194,15 @@ Public Class MidiTests
         Run("lblPorts_Click", Ctl(DeviceFixture.Port), Click())
         Assert.Equal(DeviceFixture.Port, File.ReadAllLines(data & "Init.txt")(9))
         Assert.Equal("Connected", Ctl("LabelConnect").Text)
+    End Sub
+
+    <Fact>
+    Public Sub PortOpensWithTheStopBitsAsked()
+        Dim driver As Type = GetType(FormMainMidi).Assembly.GetType("midi_handler.RS232_driver")
+        driver.GetMethod("close_portRS232").Invoke(Nothing, Nothing)
+        Assert.True(driver.GetMethod("init_portRS232").Invoke(Nothing, {DeviceFixture.Port, "31250", 8, IO.Ports.Parity.None, IO.Ports.StopBits.Two, "None", 500}))
+        Assert.Equal(IO.Ports.StopBits.Two, CType(driver.GetField("port_rs232").GetValue(Nothing), IO.Ports.SerialPort).StopBits)
+        driver.GetMethod("close_portRS232").Invoke(Nothing, Nothing)
     End Sub
 
     <Fact>
@@ -267,6 +285,15 @@ Public Class MidiTests
     End Sub
 
     <Fact>
+    Public Sub PositionPastTheStoredLengthEndsTheSong()
+        Sql("UPDATE songs SET NsecTimeSong1=11 WHERE id=1")
+        Run("Fill_Song_Master")
+        Player(1).Ctlcontrols.currentPosition = 11.5
+        Run("TimerPlaySong_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal("00:00:0", Ctl("LabelTime").Text)
+    End Sub
+
+    <Fact>
     Public Sub SeekWhilePlayingSendsTheCuesAfterTheNewPosition()
         Run("ProgressBarPL1_MouseClick", Nothing, Click(CInt(Field("ProgressBarXsize") * 6.5 / 12)))
         Run("btnPlayPause_Click", Nothing, EventArgs.Empty)
@@ -290,6 +317,17 @@ Public Class MidiTests
         Run("ButtonRecFlash_MouseClick", Nothing, Click())
         Assert.Matches("^C005@0 C007@1\d$", Rows())
         Assert.Contains("C007", File.ReadAllLines(proj & "Midi/M0000001.MDF"))
+    End Sub
+
+    <Fact>
+    Public Sub RecordingOverASongWithoutMidiFileNameKeepsTheWorkFiles()
+        File.WriteAllText(data & "WorkPath/MIDI/M0000009.MDF", "")
+        Sql("UPDATE songs SET MidiFileName='' WHERE id=1")
+        Sql("DELETE FROM multi_midi WHERE idSong=1 AND ChannelNumber=2")
+        Answer(Sub(f) Press(f, "ButtonYes"))
+        Run("ButtonRecFlash_MouseClick", Nothing, Click())
+        Assert.True(Field("RecPressed"))
+        Assert.True(File.Exists(data & "WorkPath/MIDI/M0000009.MDF"))
     End Sub
 
     <Fact>
