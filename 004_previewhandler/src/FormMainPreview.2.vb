@@ -48,8 +48,8 @@ Partial Public Class FormMainPreview
         If e.KeyChar = " "c Then
             btnPlayPause.PerformClick()
         ElseIf e.KeyChar.ToString.ToUpper = "A" Then 'apre il debug audio
-            ' Each press flips the audio debug timer on or off.
-            TimerDebugAudio.Enabled = IIf(TimerDebugAudio.Enabled, False, True)
+            ' The audio debug timer runs while the labels below are shown.
+            TimerDebugAudio.Enabled = Not Label6.Visible
             ' Label6's visibility holds the toggle state. Showing brings up only Label2 and
             ' Label6, while hiding also clears Label1 and Label5.
             If Not Label6.Visible Then
@@ -132,6 +132,13 @@ Partial Public Class FormMainPreview
     End Sub
 
     Private Sub ButtonHELP_MouseEnter(sender As Object, e As EventArgs) Handles ButtonHELP.MouseEnter
+        With ButtonAudio
+            .Left = 3
+            .ForeColor = Color.White
+        End With
+
+        PanelAudio.Visible = False
+
         With ButtonPList
             .Left = 3
             .ForeColor = Color.White
@@ -251,9 +258,12 @@ Partial Public Class FormMainPreview
     Public Sub Delete_controls_PanelPlist()
 
         ' Always remove index 0 until the panel is empty, since each removal shifts the remaining
-        ' controls down.
+        ' controls down. The labels share one Font, disposed with the first.
+        If PanelPList.Controls.Count > 0 Then PanelPList.Controls(0).Font.Dispose()
         Do Until PanelPList.Controls.Count <= 0
+            Dim Removed As Control = PanelPList.Controls(0)
             PanelPList.Controls.RemoveAt(0)
+            Removed.Dispose()
         Loop
 
     End Sub
@@ -378,8 +388,8 @@ Partial Public Class FormMainPreview
         Else
 
             PlayPressed = False
-            ' Pausing also stops the audio debug timer, so pressing "A" afterwards turns it back
-            ' on.
+            ' Pausing also stops the audio debug timer; its labels keep the last positions until
+            ' "A" hides them.
             TimerDebugAudio.Enabled = False
             TimerPlay.Stop()
             btnPlayPause.BackgroundImage = ClassPMS.ImgByResources("PLAY", "ALL")

@@ -323,9 +323,11 @@ Partial Public Class FormMainPreview
         PosizioneIndicatoreDx = 0
         fill_all_items_of_song(pathProject, nameProject, idSongPublic, SongName, CoverPage, CoverPage1Visible, CoverPage2Visible, CoverPage3Visible, Audio1ToPlay, Audio2ToPlay, TimeSong1, TimeSong2, device1_type, device2_type, device3_type, MidiFlag, MidiFile, loop_s, NLoop, ContinueNextSong, NSecPause, Album, Author, Genre, PosizioneIndicatoreSn, min_looperA, sec_looperA, PosizioneIndicatoreDx, min_looperB, sec_looperB)
         ' "--" marks a track with no file. The label text set here decides in init_play_song which
-        ' player is heard.
-        If Audio1ToPlay <> "--" Or Audio2ToPlay <> "--" Then
+        ' player is heard: track 1, or track 2 when only track 2 has a file.
+        If Audio1ToPlay <> "--" Then
             LabelAudio12.Text = "Audio 1"
+        ElseIf Audio2ToPlay <> "--" Then
+            LabelAudio12.Text = "Audio 2"
         Else
             LabelAudio12.Text = ""
         End If

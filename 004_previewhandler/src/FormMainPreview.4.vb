@@ -39,6 +39,11 @@ Partial Public Class FormMainPreview
 
         Dim Ix0_2 As Int16
 
+        ' The pictures shown before this call; each one that an output replaces is disposed below.
+        Dim OldImage1 As Image = PictureBoxDevice1Contens.Image
+        Dim OldImage2 As Image = PictureBoxDevice2Contens.Image
+        Dim OldImage3 As Image = PictureBoxDevice3Contens.Image
+
         'Array used in title
         'Se la sequenza non è unitaria
         If Not IsNothing(ArraySequence1) Then
@@ -50,10 +55,11 @@ Partial Public Class FormMainPreview
                 find1 = False
                 For Ix1 = 0 To UBound(ArraySequence1)
                     ' TimeFromStart is in tenths of a second, hence the factor 10. At 12.5 s the
-                    ' scan looks for the first entry above 125, and the entry before it is active.
-                    ' The entries must be in ascending time order.
+                    ' scan looks for the first entry above 125, and the entry before it is active;
+                    ' before the first entry's time, entry 0 stays. The entries must be in
+                    ' ascending time order.
                     If CurrentPositionPlayerSet * 10 < ArraySequence1(Ix1).TimeFromStart Then
-                        indexMarker1 = Ix1 - 1
+                        indexMarker1 = Math.Max(Ix1 - 1, 0)
                         find1 = True
                         Exit For
                     End If
@@ -166,7 +172,7 @@ Partial Public Class FormMainPreview
                 find2 = False
                 For Ix2 = 0 To UBound(ArraySequence2)
                     If CurrentPositionPlayerSet * 10 < ArraySequence2(Ix2).TimeFromStart Then
-                        indexMarker2 = Ix2 - 1
+                        indexMarker2 = Math.Max(Ix2 - 1, 0)
                         find2 = True
                         Exit For
                     End If
@@ -266,7 +272,7 @@ Partial Public Class FormMainPreview
                 find3 = False
                 For Ix3 = 0 To UBound(ArraySequence3)
                     If CurrentPositionPlayerSet * 10 < ArraySequence3(Ix3).TimeFromStart Then
-                        indexMarker3 = Ix3 - 1
+                        indexMarker3 = Math.Max(Ix3 - 1, 0)
                         find3 = True
                         Exit For
                     End If
@@ -362,6 +368,9 @@ Partial Public Class FormMainPreview
 
 
         End If
+        If OldImage1 IsNot Nothing AndAlso OldImage1 IsNot PictureBoxDevice1Contens.Image Then OldImage1.Dispose()
+        If OldImage2 IsNot Nothing AndAlso OldImage2 IsNot PictureBoxDevice2Contens.Image Then OldImage2.Dispose()
+        If OldImage3 IsNot Nothing AndAlso OldImage3 IsNot PictureBoxDevice3Contens.Image Then OldImage3.Dispose()
 
 
         ' Se l'array non è vuoto

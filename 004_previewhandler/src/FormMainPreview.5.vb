@@ -22,6 +22,8 @@ Partial Public Class FormMainPreview
 
     'inizializza il Device per stamapare le immagine sullo schermo
     Public Sub init_device1()
+        ' The picture shown before; disposed at the end once it is replaced.
+        Dim OldImage As Image = MyClass.PictureBoxDevice1Contens.Image
 
         ' Inizializza il ProgressBar per il Player sound 
         ' ... the result can be from 3 cases depending on the "DEVICE" 
@@ -208,6 +210,7 @@ Partial Public Class FormMainPreview
             outLabelWarning(LabelWarning, True, DEVICES_UNLOADED, True, 2000)
             MyClass.ButtonPencil1.Visible = False
         End If
+        If OldImage IsNot Nothing AndAlso OldImage IsNot MyClass.PictureBoxDevice1Contens.Image Then OldImage.Dispose()
     End Sub
 
     'inizializza il Device per stamapare le immagine sullo schermo
@@ -238,6 +241,8 @@ Partial Public Class FormMainPreview
             ' is shown for that position, the content is left as it was, and only the warning
             ' appears.
             If index > 0 Then
+                ' The picture shown before; disposed below once it is replaced.
+                Dim OldImage As Image = MyClass.PictureBoxDevice1Contens.Image
                 'Lo sincronizza 
                 If (device1_type = "T") Then
                     filenameOrFullPathname = PublicPreview.pathProject & ArraySequence1(index - 1).FileName
@@ -269,6 +274,7 @@ Partial Public Class FormMainPreview
                         MyClass.AxWindowsMediaPlayerD1.Visible = False
                     End If
                 End If
+                If OldImage IsNot Nothing AndAlso OldImage IsNot MyClass.PictureBoxDevice1Contens.Image Then OldImage.Dispose()
             Else
                 outLabelWarning(MyClass.LabelWarning, True, INDEX_NO_ZERO, True, 2000)
             End If
@@ -338,6 +344,8 @@ Partial Public Class FormMainPreview
     End Sub
 
     Public Sub init_device2()
+        ' The picture shown before; disposed at the end once it is replaced.
+        Dim OldImage As Image = MyClass.PictureBoxDevice2Contens.Image
         ' Inizializza il ProgressBar per il Player sound 
         ' ... the result can be from 3 cases depending on the "DEVICE" 
         MyClass.indexMarker2 = 0
@@ -508,6 +516,7 @@ Partial Public Class FormMainPreview
             outLabelWarning(LabelWarning, True, DEVICES_UNLOADED, True, 2000)
 
         End If
+        If OldImage IsNot Nothing AndAlso OldImage IsNot MyClass.PictureBoxDevice2Contens.Image Then OldImage.Dispose()
 
     End Sub
 

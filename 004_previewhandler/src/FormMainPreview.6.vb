@@ -47,6 +47,8 @@ Partial Public Class FormMainPreview
             ' Zero means even the first entry starts after the current position, so nothing
             ' changes and only the warning appears.
             If indexSeq > 0 Then
+                ' The picture shown before; disposed below once it is replaced.
+                Dim OldImage As Image = PictureBoxDevice2Contens.Image
                 If device2_type = "T" Then
                     ' Tablet file names are relative to pathProject; image and video names are
                     ' used as stored.
@@ -83,6 +85,7 @@ Partial Public Class FormMainPreview
                         AxWindowsMediaPlayerD2.Visible = False
                     End If
                 End If
+                If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBoxDevice2Contens.Image Then OldImage.Dispose()
 
 
             Else
@@ -157,6 +160,8 @@ Partial Public Class FormMainPreview
     ''' through SwitchCornice3.
     ''' </summary>
     Public Sub init_device3()
+        ' The picture shown before; disposed at the end once it is replaced.
+        Dim OldImage As Image = PictureBoxDevice3Contens.Image
         indexMarker3 = 0
         ProgressBarPL1.Value = 0
 
@@ -305,6 +310,7 @@ Partial Public Class FormMainPreview
             outLabelWarning(LabelWarning, True, DEVICES_UNLOADED, True, 2000)
 
         End If
+        If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBoxDevice3Contens.Image Then OldImage.Dispose()
 
     End Sub
 
@@ -326,6 +332,8 @@ Partial Public Class FormMainPreview
             Next
 
             If indexSeq > 0 Then
+                ' The picture shown before; disposed below once it is replaced.
+                Dim OldImage As Image = PictureBoxDevice3Contens.Image
                 If device3_type = "T" Then
                     Dim pict As String = pathProject + ArraySequence3(indexSeq - 1).FileName
                     If My.Computer.FileSystem.FileExists(pict) Then
@@ -357,6 +365,7 @@ Partial Public Class FormMainPreview
                         AxWindowsMediaPlayerD3.Visible = False
                     End If
                 End If
+                If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBoxDevice3Contens.Image Then OldImage.Dispose()
 
 
             Else

@@ -299,7 +299,9 @@ Partial Public Class FormMainPreview
             For i = 0 To Me.Controls.Count - 1
                 If Me.Controls(i).Name.Contains(control) Then
                     Try
+                        Dim Removed As Control = Me.Controls(i)
                         Me.Controls.RemoveAt(i)
+                        Removed.Dispose()
                     Catch ex As Exception
                         Dim s As String = Me.Controls(i).Name
                         Stop
@@ -458,6 +460,7 @@ Partial Public Class FormMainPreview
             End If
             objConn.Close()
         Catch ex As Exception
+            If Not IsNothing(objConn) Then objConn.Close()
             outLabelWarning(LabelWarning, True, ex.Message, True, 2000)
         End Try
 

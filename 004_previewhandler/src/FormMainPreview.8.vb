@@ -432,6 +432,7 @@ Partial Public Class FormMainPreview
             objCommand.ExecuteNonQuery()
             objConn.Close()
         Catch ex As Exception
+            If Not IsNothing(objConn) Then objConn.Close()
             MsgBox(ex.Message)
         End Try
     End Sub

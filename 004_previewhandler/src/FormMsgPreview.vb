@@ -271,6 +271,8 @@ Public Class FormMsgPreview
         ' The region is built from the path, so clicks and drawing outside the rounded shape do
         ' not reach the form.
         MyForm.Region = New Region(shape)
+        fill.Dispose()
+        rec.Dispose()
 
     End Sub
 

@@ -79,6 +79,18 @@ Public Class PreviewTests
         End While
     End Sub
 
+    ''' <summary>Changes the sample project's database, e.g. to give a song other rows.</summary>
+    Private Shared Sub Sql(command As String)
+        Dim db As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PMSProjects", "Sample", "Sample.db")
+        Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & db & ";Version=3;")
+            conn.Open()
+            Using cmd As System.Data.SQLite.SQLiteCommand = conn.CreateCommand()
+                cmd.CommandText = command
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
     Private Function Ctl(Of T As Control)(name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)
     End Function
@@ -138,9 +150,20 @@ Public Class PreviewTests
         Assert.StartsWith("00:04", Ctl(Of Label)("LabelTime").Text)
         Assert.InRange(Ctl(Of ProgressBar)("ProgressBarPL1").Value, 30, 45)
         Assert.NotSame(page, Ctl(Of PictureBox)("PictureBoxDevice1Contens").Image)
+        Assert.Throws(Of ArgumentException)(Function() page.Width)
         Assert.Contains("C0 20", Received(mark))
         Key(" "c)
         Assert.False(Member("PlayPressed"))
+    End Sub
+
+    <Fact>
+    Public Sub PlayBeforeTheFirstItemsTimeShowsTheFirstItem()
+        Start()
+        Sql("UPDATE devicesequence SET TimeFromStart = TimeFromStart + 30 WHERE IdSong = 1")
+        form.readDataSong()
+        Seek(2 / 12)
+        CType(form.Controls.Find("btnPlayPause", True)(0), Button).PerformClick()
+        Assert.Equal(CShort(0), Member("indexMarker1"))
     End Sub
 
     <Fact>
@@ -223,6 +246,7 @@ Public Class PreviewTests
         Assert.NotEqual(firstLeft, a.Left)
         Raise(Ctl(Of Panel)("PanelPList").Controls("Encore"), "OnMouseDown")
         Assert.Equal(firstLeft, a.Left)
+        Assert.Equal(CShort(0), Member("sec_looperA"))
     End Sub
 
     <Fact>
@@ -252,6 +276,16 @@ Public Class PreviewTests
         Assert.Equal(100, player2.settings.balance)
         Raise(Ctl(Of Button)("ButtonMute2"), "OnMouseClick")
         Assert.Equal(0, player2.settings.volume)
+    End Sub
+
+    <Fact>
+    Public Sub ASongWithOnlyItsSecondTrackIsHeardOnIt()
+        Start()
+        Sql("UPDATE songs SET Audio1 = 0, Audio1FileName = '--', NsecTimeSong1 = 0 WHERE id = 1")
+        form.readDataSong()
+        Assert.Equal("Audio 2", Ctl(Of Label)("LabelAudio12").Text)
+        Assert.Equal(0, Ctl(Of AxWindowsMediaPlayer)("AxWindowsMediaPlayer1").settings.volume)
+        Assert.Equal(50, Ctl(Of AxWindowsMediaPlayer)("AxWindowsMediaPlayer2").settings.volume)
     End Sub
 
     <Fact>
