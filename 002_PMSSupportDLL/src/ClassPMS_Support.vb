@@ -168,6 +168,8 @@ Public Class ClassPMS_Support
         RGpath.AddLine(PtLeftUpperEnd, PtRightDownsEnd2)
 
         MyForm.Region = New Region(RGpath)
+        G.Dispose()
+        Bmap.Dispose()
     End Sub
 
     ''' <summary>
