@@ -154,6 +154,9 @@ Public Class FormImage
             .Width = 507
             .Height = 268
         End With
+        ' FloatZoom scales from these sizes.
+        Wm0 = Me.Width : W0 = Me.PictureBoxContents.Width
+        Hm0 = Me.Height : H0 = Me.PictureBoxContents.Height
         Me.PictureBoxCornice.BackgroundImage = ClassPMS.ImgByResources("CORNICE_FLOTTANTE_O", "devices_handler")
         Me.ButtonMinimize.BackgroundImage = ClassPMS.ImgByResources("MINIMIZE", "ALL")
         Me.btnHome.BackgroundImage = ClassPMS.ImgByResources("HOME", "ALL")
@@ -200,7 +203,9 @@ Public Class FormImage
     Public Sub display_contentsImage(fileImage As String)
 
         ' Image.FromFile keeps the file locked while the image is in use.
+        Dim OldImage As Image = Me.PictureBoxContents.BackgroundImage
         Me.PictureBoxContents.BackgroundImage = System.Drawing.Image.FromFile(fileImage)
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         My.Application.DoEvents()
         Me.TopMost = True
     End Sub
@@ -247,7 +252,12 @@ Public Class FormImage
         GraphicPath.AddLine(CurvePointF_11, CurvePointF_21)
 
         ' Both drawing and mouse hits are clipped to this path.
+        Dim OldRegion As Region = MyForm.Region
         MyForm.Region = New Region(GraphicPath)
+        If OldRegion IsNot Nothing Then OldRegion.Dispose()
+        GraphicPath.Dispose()
+        G.Dispose()
+        B.Dispose()
 
     End Sub
 

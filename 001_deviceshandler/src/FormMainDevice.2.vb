@@ -195,8 +195,8 @@ Partial Public Class FormMainDevice
         ' Total_Time is taken in seconds and shown as minutes:seconds. For example, 185 gives 185
         ' \ 60 = 3 and 185 Mod 60 = 5, so the label reads "03:05".
         Total_Time = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
-        Time_Former = Format((Total_Time \ 60), "0#")
-        Time_Latter = Format((Total_Time Mod 60), "0#")
+        Time_Former = Format((Fix(Total_Time) \ 60), "0#")
+        Time_Latter = Format((Fix(Total_Time) Mod 60), "0#")
         LabelTotalTime.Text = Time_Former & ":" & Time_Latter
         CurrentPositionPlayerSet = 1
 
@@ -250,6 +250,7 @@ Partial Public Class FormMainDevice
             End If
             NumPag(indexPictureScroll)
         Else
+            ArraySequence = Nothing
             clearControlsLbl("MarkPicture")
         End If
 
@@ -477,8 +478,8 @@ Partial Public Class FormMainDevice
         PointerThumb = 0
 
         Total_Time = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
-        Time_Former = Format((Total_Time \ 60), "0#")
-        Time_Latter = Format((Total_Time Mod 60), "0#")
+        Time_Former = Format((Fix(Total_Time) \ 60), "0#")
+        Time_Latter = Format((Fix(Total_Time) Mod 60), "0#")
         LabelTotalTime.Text = Time_Former & ":" & Time_Latter
         CurrentPositionPlayerSet = 1
 
@@ -496,6 +497,7 @@ Partial Public Class FormMainDevice
             End If
             NumPag(indexPictureScroll)
         Else
+            ArraySequence = Nothing
             clearControlsLbl("MarkPicture")
         End If
         ContentsScrolling(indexPictureScroll)
@@ -572,8 +574,8 @@ Partial Public Class FormMainDevice
         PointerThumb = 0
 
         Total_Time = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
-        Time_Former = Format((Total_Time \ 60), "0#")
-        Time_Latter = Format((Total_Time Mod 60), "0#")
+        Time_Former = Format((Fix(Total_Time) \ 60), "0#")
+        Time_Latter = Format((Fix(Total_Time) Mod 60), "0#")
         LabelTotalTime.Text = Time_Former & ":" & Time_Latter
         CurrentPositionPlayerSet = 1
 
@@ -591,6 +593,7 @@ Partial Public Class FormMainDevice
             End If
             NumPag(indexPictureScroll)
         Else
+            ArraySequence = Nothing
             clearControlsLbl("MarkPicture")
         End If
         ContentsScrolling(indexPictureScroll)

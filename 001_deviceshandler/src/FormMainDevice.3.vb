@@ -32,8 +32,8 @@ Partial Public Class FormMainDevice
         ' The total time of song A or song B is chosen by RadioButtonA1.
         fillTotTime = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
         ' For example, 185 s gives "03" and "05", shown as "03:05".
-        TotalTime = Format(CLng(fillTotTime) \ 60, "0#")
-        TotalTimesecond = Format(fillTotTime Mod 60, "0#")
+        TotalTime = Format(Fix(fillTotTime) \ 60, "0#")
+        TotalTimesecond = Format(Fix(fillTotTime) Mod 60, "0#")
         LabelTotalTime.Text = TotalTime + ":" + TotalTimesecond
         CurrentPositionPlayerSet = 1
         ' Scroll positions are 1-based: ContentsScrolling reads arrayThumbnail(index - 1), so
@@ -52,6 +52,7 @@ Partial Public Class FormMainDevice
             End If
             NumPag(indexPictureScroll)
         Else
+            ArraySequence = Nothing
             clearControlsLbl("MarkPicture")
         End If
         ' This runs even with no thumbnails, so all four frames fall back to the empty-frame
@@ -138,6 +139,7 @@ Partial Public Class FormMainDevice
         For indexcorrente = indexInitThumb To indexInitThumb + 3
             Select Case indexcorrente
                 Case indexInitThumb 'disegno la prima cornice
+                    Dim OldImage As Image = PictureBoxContent1.Image
                     ' CornyceCont is the array index of the frame's thumbnail, compared with the
                     ' thumbnail count. With indexInitThumb 1 and two thumbnails, frames 1 and 2
                     ' get media and frames 3 and 4 get the empty-frame picture.
@@ -174,7 +176,9 @@ Partial Public Class FormMainDevice
                                                     classPMS.ImgByResources("CORNICE_VUOTA", "devices_handler"))
                         PictureBoxContent1.Visible = True
                     End If
+                    If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBoxContent1.Image Then OldImage.Dispose()
                 Case indexInitThumb + 1 'disegno la seconda  cornice
+                    Dim OldImage As Image = PictureBoxContent2.Image
                     If CornyceCont < MaxNumThumb Then
                         If DeviceType = "T" Then
                             PictureBoxContent2.Image = System.Drawing.Image.FromFile(PathProject & arrayThumbnail(indexcorrente - 1).FileName)
@@ -197,7 +201,9 @@ Partial Public Class FormMainDevice
 
                         PictureBoxContent2.Visible = True
                     End If
+                    If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBoxContent2.Image Then OldImage.Dispose()
                 Case indexInitThumb + 2 'disegno la terza cornice
+                    Dim OldImage As Image = PictureBoxContent3.Image
                     If CornyceCont < MaxNumThumb Then
                         If DeviceType = "T" Then
                             PictureBoxContent3.Image = System.Drawing.Image.FromFile(PathProject & arrayThumbnail(indexcorrente - 1).FileName)
@@ -220,7 +226,9 @@ Partial Public Class FormMainDevice
 
                         PictureBoxContent3.Visible = True
                     End If
+                    If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBoxContent3.Image Then OldImage.Dispose()
                 Case indexInitThumb + 3 'disegno la 4' cornice
+                    Dim OldImage As Image = PictureBoxContent4.Image
                     If CornyceCont < MaxNumThumb Then
                         If DeviceType = "T" Then
                             PictureBoxContent4.Image = System.Drawing.Image.FromFile(PathProject & arrayThumbnail(indexcorrente - 1).FileName)
@@ -242,6 +250,7 @@ Partial Public Class FormMainDevice
                                                     classPMS.ImgByResources("CORNICE_VUOTA", "devices_handler"))
                         PictureBoxContent4.Visible = True
                     End If
+                    If OldImage IsNot Nothing AndAlso OldImage IsNot PictureBoxContent4.Image Then OldImage.Dispose()
             End Select
             CornyceCont += 1
         Next indexcorrente
@@ -384,7 +393,7 @@ Partial Public Class FormMainDevice
                     Filevideo = ArraySequence(i - 1).FileName
                     OutFloatVideo(Filevideo)
                     ' Rempositioning Player
-                    For ptrPlayer1 = 0 To UBound(arrayThumbnail) + 1 - indexPictureScroll
+                    For ptrPlayer1 = 0 To UBound(arrayThumbnail)
                         If ArraySequence(i - 1).FileName = arrayThumbnail(ptrPlayer1).FileName Then
                             Select Case ptrPlayer1 + 1 - indexPictureScroll
                                 Case 0

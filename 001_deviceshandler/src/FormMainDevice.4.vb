@@ -101,7 +101,9 @@ Partial Public Class FormMainDevice
             For i = 0 To Me.Controls.Count - 1
                 If Me.Controls(i).Name.Contains(control) Then
                     Try
+                        Dim Removed As Control = Me.Controls(i)
                         Controls.RemoveAt(i)
+                        Removed.Dispose()
 
                     Catch ex
                         NameObject = Me.Controls(i).Name
@@ -258,7 +260,7 @@ Partial Public Class FormMainDevice
                 PositionLabel = 4
         End Select
 
-        If PointerThumb > UBound(arrayThumbnail) Then Exit Sub     'Esce se ha cliccato su un thum che non ha contenuti
+        If IsNothing(arrayThumbnail) OrElse PointerThumb > UBound(arrayThumbnail) Then Exit Sub     'Esce se ha cliccato su un thum che non ha contenuti
 
         'Setta le label a descrizione del file 
         SetLabel(PositionLabel)
@@ -567,6 +569,7 @@ Partial Public Class FormMainDevice
             CoverPage3Visible = CType(objReader("CoverPage3Visible"), Boolean)
             num_records = num_records + 1
         Loop
+        objConn.Close()
 
         If num_records = 1 Then
             fill_all_items_of_song = True        'ok lo trova

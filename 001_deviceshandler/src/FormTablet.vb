@@ -137,7 +137,9 @@ Public Class FormTablet
     Public Sub display_contentsTablet(ByVal fileTablet As String)
         ' Image.FromFile keeps the file locked while the image is in use, and it throws if the
         ' path is missing or is not a valid image.
+        Dim OldImage As Image = PictureBoxTabletContent.BackgroundImage
         PictureBoxTabletContent.BackgroundImage = Image.FromFile(fileTablet)
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         'routine arrotonda bordi window
         ArrotondaFormGen(Me)
         TopMost = True
@@ -173,7 +175,12 @@ Public Class FormTablet
         FormPath.AddLine(LT, LB)
         ' The region clips both painting and mouse hits to the rounded shape, and it is rebuilt on
         ' every move or resize.
+        Dim OldRegion As Region = MyForm.Region
         MyForm.Region = New Region(FormPath)
+        If OldRegion IsNot Nothing Then OldRegion.Dispose()
+        FormPath.Dispose()
+        GraphicsForm.Dispose()
+        BitmapForm.Dispose()
     End Sub
     'FINE proprietà FORM 
 

@@ -231,6 +231,9 @@ Public Class FormVideo
             .Height = 268
             .BackColor = Color.Black
         End With
+        ' FloatZoom scales from these sizes.
+        Wm0 = Me.Width : W0 = PictureBoxContents.Width
+        Hm0 = Me.Height : H0 = PictureBoxContents.Height
         PictureBoxCornice.BackgroundImage = ClassPMS.ImgByResources("CORNICE_FLOTTANTE_O", "devices_handler")
 
         With AxWindowsMediaPlayer2
@@ -400,7 +403,9 @@ Public Class FormVideo
         PictureBoxContents.Visible = True
         ' Image.FromFile keeps the file locked while the image is in use, and throws if the file
         ' is missing or is not a valid image.
+        Dim OldImage As Image = PictureBoxContents.BackgroundImage
         PictureBoxContents.BackgroundImage = Image.FromFile(ImgFile)
+        If OldImage IsNot Nothing Then OldImage.Dispose()
 
         Application.DoEvents()
 
@@ -445,7 +450,12 @@ Public Class FormVideo
 
         ' The region clips the whole window, child controls included, to the path. It holds fixed
         ' coordinates, so it must be rebuilt whenever the size changes.
+        Dim OldRegion As Region = MyForm.Region
         MyForm.Region = New Region(Rettangolo)
+        If OldRegion IsNot Nothing Then OldRegion.Dispose()
+        Rettangolo.Dispose()
+        MyGraphic.Dispose()
+        MyBitmap.Dispose()
     End Sub
 #End Region
 

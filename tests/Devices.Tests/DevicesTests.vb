@@ -190,6 +190,14 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
+    Public Sub SongLoadClosesItsConnection()
+        Run("", "", Sub(main)
+                        Fire(main, "fill_all_items_of_song", Proj & "/", "Sample.db", "1", "1", 0, "", "", "", 0.0, 0.0, "", "", "", "", False, False, False, 0S)
+                        Assert.Equal(System.Data.ConnectionState.Closed, CType(Field(main, "objConn"), SQLiteConnection).State)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job5_SeekShowsTheItemAtTheClickedTime()
         Run("", "", Sub(main)
                         Click(main, "ButtonFloat_Yes")
@@ -244,6 +252,17 @@ Public Class DevicesTests
                         Assert.Equal("3", Ctl(main, "LabelNDevice").Text)
                         Assert.Equal("V", Field(main, "DeviceType"))
                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeviceWithoutItemsDropsTheOldCuesAndIgnoresSlotClicks()
+        Run("", "DELETE FROM devicedata WHERE IdSong=1 AND DeviceNum=2", Sub(main)
+                                                                           Click(main, "ButtonFloat_Yes")
+                                                                           Fire(main, "btnDevice_MouseClick", Ctl(main, "btnNextDevice"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                                                                           Fire(main, "PictureBoxContent_Click", Ctl(main, "PictureBoxContent1"), EventArgs.Empty)
+                                                                           Click(main, "ProgressBarPL1", x:=CInt(Field(main, "ProgressBarXsize") * 0.75))
+                                                                           Assert.False(Window("FormImage").Visible)
+                                                                       End Sub)
     End Sub
 
     <Fact>
@@ -320,6 +339,30 @@ Public Class DevicesTests
                         Assert.Equal(tablet.Left.ToString(), File.ReadAllLines(Path.Combine(Data, "T_Geometry.txt"))(0))
                         Fire(tablet, "btnHome_MouseClick", Nothing, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                         Assert.False(tablet.Visible)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImageAndVideoWindowsZoomFromTheirStartSize()
+        Run("", "", Sub(main)
+                        For Each name In {"FormImage", "FormVideo"}
+                            Dim float = Window(name)
+                            float.Show()
+                            float.Width = 900
+                            Fire(float, "FloatZoom")
+                            Assert.Equal(760, Ctl(float, "PictureBoxContents").Width)
+                        Next
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MovedImageWindowReleasesItsOldRegion()
+        Run("", "", Sub(main)
+                        Dim image = Window("FormImage")
+                        image.Show()
+                        Dim old = image.Region
+                        image.Left += 10
+                        Assert.Throws(Of ArgumentException)(Sub() old.GetBounds(image.CreateGraphics()))
                     End Sub)
     End Sub
 
