@@ -611,9 +611,11 @@ Partial Public Class FormMainMidi
     End Function
 
     Public Sub DeleteLabelModules()
-        ' Always removes index 0, since each removal shifts the rest down.
+        ' Always disposes index 0 (with the font CreateLabelModules made for it), since each
+        ' disposal removes it and shifts the rest down.
         While PanelListModules.Controls.Count > 0
-            PanelListModules.Controls.RemoveAt(0)
+            PanelListModules.Controls(0).Font.Dispose()
+            PanelListModules.Controls(0).Dispose()
         End While
     End Sub
 

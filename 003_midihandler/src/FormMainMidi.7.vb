@@ -109,7 +109,8 @@ Partial Public Class FormMainMidi
 
     Public Sub Delete_controls_PanelPlist()
         Do While PanelPlist.Controls.Count > 0
-            PanelPlist.Controls.RemoveAt(0)
+            PanelPlist.Controls(0).Font.Dispose()
+            PanelPlist.Controls(0).Dispose()
         Loop
     End Sub
 
