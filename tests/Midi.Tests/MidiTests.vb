@@ -232,12 +232,7 @@ Public Class MidiTests
 
     <Fact>
     Public Sub EmptyPlaylistKeepsTheCurrentOne()
-        Using conn As New System.Data.SQLite.SQLiteConnection("Data Source=" & proj & "Sample.db;Version=3;")
-            conn.Open()
-            Dim cmd = conn.CreateCommand()
-            cmd.CommandText = "INSERT INTO plist (idPLIST, PListName) VALUES (3, 'Empty')"
-            cmd.ExecuteNonQuery()
-        End Using
+        Sql("INSERT INTO plist (idPLIST, PListName) VALUES (3, 'Empty')")
         Run("init_menu")
         Answer(Sub(f) Press(f, "ButtonOk"))
         Run("lblPlist_Click", Ctl("Empty"), Click())
