@@ -114,9 +114,6 @@ Public Class ClassPMS_Support
     ''' again after a resize.
     ''' </summary>
     Public Sub ArrotondaFormGen(ByVal MyForm As System.Windows.Forms.Form, ByVal radius As Integer)
-        Dim Bmap As New Bitmap(MyForm.Width, MyForm.Height)
-        Dim G As Graphics = Graphics.FromImage(Bmap)
-
         Dim PtLeftUpperBegin As Point
         Dim PtRightUpperBegin As Point
         Dim PtLeftDownsBegin As Point
@@ -168,8 +165,6 @@ Public Class ClassPMS_Support
         RGpath.AddLine(PtLeftUpperEnd, PtRightDownsEnd2)
 
         MyForm.Region = New Region(RGpath)
-        G.Dispose()
-        Bmap.Dispose()
     End Sub
 
     ''' <summary>
@@ -254,7 +249,6 @@ Public Class ClassPMS_Support
     ''' call catches its own error and returns 0.
     ''' </summary>
     Public Function DirectorySize(ByVal sPath As String, ByVal bRecursive As Boolean) As Long
-        Dim folderCount As Double = 0
         Dim flen As Long = 0
         Dim di As New System.IO.DirectoryInfo(sPath)
 
@@ -265,7 +259,6 @@ Public Class ClassPMS_Support
             If bRecursive Then
                 For Each cdi As System.IO.DirectoryInfo In di.GetDirectories()
                     flen = flen + DirectorySize(cdi.FullName, True)
-                    folderCount += 1
                 Next
             End If
             Return flen
@@ -330,16 +323,11 @@ Public Class ClassPMS_Support
                                    ByRef id As Integer) As Boolean
         Dim connectionString As String
         Dim nr As Short = 0
-        Dim index As Short
-        Dim name As String
 
         Try
             ' PathP and NameP are joined with no separator, so PathP must end with one, e.g.
             ' "C:\data\" & "songs.db".
             connectionString = "Data Source=" & PathP & NameP & ";Version=3;"
-            index = 0
-            name = ""
-
             objConn = New SQLiteConnection(connectionString)
             objConn.Open()
             objCommand = objConn.CreateCommand
@@ -378,14 +366,9 @@ Public Class ClassPMS_Support
 
         Dim connectionString As String
         Dim nr As Short = 0
-        Dim index As Short
-        Dim name As String
 
         Try
             connectionString = "Data Source=" & PathP & NameP & ";Version=3;"
-            index = 0
-            name = ""
-
             objConn = New SQLiteConnection(connectionString)
             objConn.Open()
             objCommand = objConn.CreateCommand
@@ -455,10 +438,8 @@ Public Class ClassPMS_Support
                                   ByVal NameP As String, _
                                   ByRef ArrayInternal() As String) As Short
         Dim connectionString As String
-        Dim name As String
         Dim nr As Short
         nr = 0
-        name = ""
         connectionString = "Data Source=" & PathP & NameP & ";Version=3;"
         objConn = New SQLiteConnection(connectionString)
         objConn.Open()
@@ -467,7 +448,6 @@ Public Class ClassPMS_Support
             objCommand.CommandText = "SELECT * FROM plist"
             objReader = objCommand.ExecuteReader()
             Do While objReader.Read()
-                name = objReader("PListName")
                 ReDim Preserve ArrayInternal(nr)
                 ArrayInternal(nr) = objReader("PListName")
                 nr = nr + 1
