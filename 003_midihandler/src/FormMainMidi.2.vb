@@ -1,4 +1,3 @@
-Imports HandlerImgDLL.ClassHandlerImg
 Imports System.Threading
 
 

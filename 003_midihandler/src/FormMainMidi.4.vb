@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Data.SqlClient
 Imports System.IO.Ports
 Imports Microsoft.Win32
 Imports System.Drawing

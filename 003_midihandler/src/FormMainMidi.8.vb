@@ -1,6 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Data.OleDb
-Imports System.Data.Sql
 Imports System.Data.SQLite
 
 Partial Class FormMainMidi
