@@ -294,10 +294,9 @@ Partial Public Class FormMainMidi
 #Region " Bottoni in Alto DX : Minimize, Send e HOME "
 
     Private Sub btnHome_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnHome.MouseClick
-        ' The window position is saved to entries 6 and 7 before exiting. End terminates the
-        ' process without running form closing events, so this write and the timer stop must come
-        ' first.
-        arrayINI(6) = Me.Left : arrayINI(7) = Me.Top
+        ' The window position is saved to Init.txt before exiting. End terminates the process
+        ' without running form closing events, so this write and the timer stop must come first.
+        arrayINI(LEFT_MAIN) = Me.Left : arrayINI(TOP_MAIN) = Me.Top
         System.IO.File.WriteAllLines(dirEseguibileData & "\Init.txt", arrayINI)
         TimerWriteMDF.Stop()
         End

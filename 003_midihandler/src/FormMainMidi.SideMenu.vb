@@ -104,7 +104,7 @@ Partial Public Class FormMainMidi
     Private Sub ButtonAddModule_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonAddModule.MouseLeave
 
         With ButtonAddModule
-            .Left = 3
+            .Left = LEFT_MENU
             .ForeColor = Color.White
         End With
 
@@ -175,7 +175,7 @@ Partial Public Class FormMainMidi
     Private Sub ButtonRenModule_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonRenModule.MouseLeave
 
         With ButtonRenModule
-            .Left = 3
+            .Left = LEFT_MENU
             .ForeColor = Color.White
         End With
 
@@ -299,7 +299,7 @@ Partial Public Class FormMainMidi
     Private Sub ButtonDelModule_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDelModule.MouseLeave
 
         With ButtonDelModule
-            .Left = 3
+            .Left = LEFT_MENU
             .ForeColor = Color.White
         End With
 
@@ -409,9 +409,8 @@ Partial Public Class FormMainMidi
         'aggiornamento rs232
         port_rs232.Close()
         portname = LabelCom.Text
-        ' Slot 9 of the init data holds the port name. It is saved to Init.txt so the choice is
-        ' kept for the next start.
-        arrayINI(9) = portname
+        ' The port name is saved to Init.txt so the choice is kept for the next start.
+        arrayINI(PORT_NAME) = portname
 
         File.WriteAllLines(dirEseguibileData & "\Init.txt", arrayINI)
 
