@@ -162,7 +162,7 @@ Partial Public Class FormMainMidi
 
     Protected Function TimeStr() As String
         Dim mom As DateTime = Now
-        Return IIf(mom.Hour = 0, "00", IIf(mom.Hour < 10, "0" & mom.Hour, mom.Hour)) & ":" & IIf(mom.Minute = 0, "00", IIf(mom.Minute < 10, "0" & mom.Minute, mom.Minute)) & ":" & IIf(mom.Second = 0, "00", IIf(mom.Second < 10, "0" & mom.Second, mom.Second)) & "." & IIf(mom.Millisecond = 0, "000", IIf(mom.Millisecond < 10, "00" & mom.Millisecond, IIf(mom.Millisecond < MAX_N_SONG_NOTEXISTING, "0" & mom.Millisecond, mom.Millisecond)))
+        Return IIf(mom.Hour = 0, "00", IIf(mom.Hour < 10, "0" & mom.Hour, mom.Hour)) & ":" & IIf(mom.Minute = 0, "00", IIf(mom.Minute < 10, "0" & mom.Minute, mom.Minute)) & ":" & IIf(mom.Second = 0, "00", IIf(mom.Second < 10, "0" & mom.Second, mom.Second)) & "." & IIf(mom.Millisecond = 0, "000", IIf(mom.Millisecond < 10, "00" & mom.Millisecond, IIf(mom.Millisecond < 100, "0" & mom.Millisecond, mom.Millisecond)))
     End Function
 
     Private Sub markerCreateOne(indexProgress As Int16, TimeFromStart As Double, ByRef MarkerName As String, ByRef x_marker As Double)

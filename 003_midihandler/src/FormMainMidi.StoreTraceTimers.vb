@@ -342,8 +342,8 @@ Partial Public Class FormMainMidi
         Dim Samm As Double
         Dim TotalTime As Double = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
         ' 100 is the top of the player's 0 to 100 volume range; the muted player gets 0.
-        AxWindowsMediaPlayer1.settings.volume = IIf(ButtonAudio1.ForeColor = Color.Lime, MAX_N_SONG_NOTEXISTING, 0)
-        AxWindowsMediaPlayer2.settings.volume = IIf(ButtonAudio2.ForeColor = Color.Lime, MAX_N_SONG_NOTEXISTING, 0)
+        AxWindowsMediaPlayer1.settings.volume = IIf(ButtonAudio1.ForeColor = Color.Lime, 100, 0)
+        AxWindowsMediaPlayer2.settings.volume = IIf(ButtonAudio2.ForeColor = Color.Lime, 100, 0)
         Samm = 0
         Dim frameCode As String
         ' "--" marks no song; position comes from the player that start_play started: player 1
