@@ -4,7 +4,7 @@ Imports System.Threading
 Partial Public Class FormMainMidi
     Inherits System.Windows.Forms.Form
 
-    Private Sub FormMidi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormMainMidi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         init()
     End Sub
 

@@ -789,7 +789,7 @@ Fine:
     ''' Writing is deferred to this timer; callers only set WriteMDF_OK. The flag is cleared after
     ''' UpdateMDF returns, so a write that throws stays pending and is retried on the next tick.
     ''' </summary>
-    Private Sub Timer3_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerWriteMDF.Tick
+    Private Sub TimerWriteMDF_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerWriteMDF.Tick
         If WriteMDF_OK Then
             UpdateMDF()
             WriteMDF_OK = False

@@ -19,15 +19,15 @@ Partial Public Class FormMainMidi
         btnPlayPause.BackgroundImage = IIf(PlayPressed, ClassPMS.ImgByResources("PAUSE", "ALL"), ClassPMS.ImgByResources("PLAY", "ALL"))
     End Sub
 
-    Private Sub ButtonStop_MouseClick(sender As Object, e As MouseEventArgs) Handles ButtonBack.MouseClick
+    Private Sub ButtonBack_MouseClick(sender As Object, e As MouseEventArgs) Handles ButtonBack.MouseClick
         backPosition()
     End Sub
 
-    Private Sub ButtonStop_MouseEnter(sender As Object, e As EventArgs) Handles ButtonBack.MouseEnter
+    Private Sub ButtonBack_MouseEnter(sender As Object, e As EventArgs) Handles ButtonBack.MouseEnter
         ButtonBack.BackgroundImage = ClassPMS.ImgByResources("PREV_SONG_ON", "ALL")
     End Sub
 
-    Private Sub ButtonStop_MouseLeave(sender As Object, e As EventArgs) Handles ButtonBack.MouseLeave
+    Private Sub ButtonBack_MouseLeave(sender As Object, e As EventArgs) Handles ButtonBack.MouseLeave
         ButtonBack.BackgroundImage = ClassPMS.ImgByResources("PREV_SONG", "ALL")
     End Sub
 
@@ -184,7 +184,7 @@ Partial Public Class FormMainMidi
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonClearTrace.Click
+    Private Sub ButtonClearTrace_Click(sender As Object, e As EventArgs) Handles ButtonClearTrace.Click
         ListBoxTrace.Items.Clear()
     End Sub
 
@@ -299,15 +299,15 @@ Partial Public Class FormMainMidi
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub LabelLinkKaraoke_MouseClick(sender As Object, e As MouseEventArgs) Handles LabelLinkFaceBook.MouseClick
+    Private Sub LabelLinkFaceBook_MouseClick(sender As Object, e As MouseEventArgs) Handles LabelLinkFaceBook.MouseClick
         Process.Start(" https://www.facebook.com/examplepage")
     End Sub
 
-    Private Sub LabelLinkKaraoke_MouseMove(sender As Object, e As MouseEventArgs) Handles LabelLinkFaceBook.MouseMove
+    Private Sub LabelLinkFaceBook_MouseMove(sender As Object, e As MouseEventArgs) Handles LabelLinkFaceBook.MouseMove
         Cursor.Current = Cursors.Hand
     End Sub
 
-    Private Sub LabelLinkKaraoke_MouseLeave(sender As Object, e As EventArgs) Handles LabelLinkFaceBook.MouseLeave
+    Private Sub LabelLinkFaceBook_MouseLeave(sender As Object, e As EventArgs) Handles LabelLinkFaceBook.MouseLeave
         Cursor.Current = Cursors.Default
     End Sub
 

@@ -255,7 +255,7 @@ Public Class MidiTests
     Public Sub NextAndBackChangeSong()
         Run("btnNextSong_MouseClick", Nothing, Click())
         Assert.Equal("Second Song", Ctl("LabelSongName").Text)
-        Run("ButtonStop_MouseClick", Nothing, Click())
+        Run("ButtonBack_MouseClick", Nothing, Click())
         Assert.Equal("First Song", Ctl("LabelSongName").Text)
         Assert.Equal("C010", Ctl("txtCodeMidi").Text)
     End Sub
@@ -400,7 +400,7 @@ Public Class MidiTests
         Run("ListBoxTrace_MouseClick", Nothing, Click())
         Run("ButtonSend_Click", Nothing, EventArgs.Empty)
         Assert.True(WaitFor(Function() dev.Log.Contains("C0 22"), 2))
-        Run("Button1_Click", Nothing, EventArgs.Empty)
+        Run("ButtonClearTrace_Click", Nothing, EventArgs.Empty)
         Assert.Equal(0, trace.Items.Count)
     End Sub
 End Class
