@@ -235,12 +235,12 @@ Partial Public Class FormMainMidi
                     Dim MarkerOk As Boolean = False
                     If indexM > 0 Then
                         If indexM < UBound(arrayMidiCode) Then
-                            If newT * 10 > CDbl(arrayMidiCode(indexM - 1).TimeFromStart) And _
-                               newT * 10 < CDbl(arrayMidiCode(indexM + 1).TimeFromStart) Then
+                            If newT * 10 > arrayMidiCode(indexM - 1).TimeFromStart And _
+                               newT * 10 < arrayMidiCode(indexM + 1).TimeFromStart Then
                                 MarkerOk = True
                             End If
                         Else
-                            If newT * 10 > CDbl(arrayMidiCode(indexM - 1).TimeFromStart) Then
+                            If newT * 10 > arrayMidiCode(indexM - 1).TimeFromStart Then
                                 MarkerOk = True
                             End If
                         End If
@@ -270,7 +270,7 @@ Partial Public Class FormMainMidi
                 ' The in-memory time is rounded to whole tenths. The record is updated with the
                 ' unrounded value and the marker's final left position.
                 .TimeFromStart = Math.Round(positionT * 10, 0)
-                UpdateRecordDeviceSequence(pathProject, nameProject, .idMidi, CDbl(positionT * 10), CInt(.X_marker))
+                UpdateRecordDeviceSequence(pathProject, nameProject, .idMidi, positionT * 10, CInt(.X_marker))
             End With
             WriteMDF_OK = True
             dragMarker = False
