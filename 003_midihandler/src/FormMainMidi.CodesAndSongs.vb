@@ -175,7 +175,7 @@ Partial Public Class FormMainMidi
         Dim X_end As Int16 = (ProgressBarPL1.Left + ProgressBarXsize)
 
         Dim MarkCreate As New PictureBox
-        Dim TotMinutes As Double
+        Dim TotSeconds As Double
 
         With MarkCreate
             .Name = "MarkPicture" + indexProgress.ToString
@@ -187,11 +187,11 @@ Partial Public Class FormMainMidi
             .BackgroundImage = ClassPMS.ImgByResources("MARKER_YELLOW", "ALL")
             .BackgroundImageLayout = ImageLayout.Stretch
             .Visible = True
-            TotMinutes = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
-            ' TimeFromStart is in tenths of a second and TotMinutes in seconds. For a 400 px bar,
+            TotSeconds = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
+            ' TimeFromStart is in tenths of a second and TotSeconds in seconds. For a 400 px bar,
             ' a 200 s song and a cue at 500 (50 s), the offset is 100 px. Half the marker width is
             ' subtracted so the marker is centred on that point.
-            .Left = X_ini - MarkWidth / 2 + (X_end - X_ini) * TimeFromStart / (TotMinutes * 10)
+            .Left = X_ini - MarkWidth / 2 + (X_end - X_ini) * TimeFromStart / (TotSeconds * 10)
             x_marker = .Left
             .Top = Y_ini
             .Width = MarkWidth
@@ -296,11 +296,11 @@ Partial Public Class FormMainMidi
         ' with Maximum 1000 gives 500.
         ProgressBarPL1.Value = X_PosBar * ProgressBarPL1.Maximum / ProgressBarXsize
         My.Application.DoEvents()
-        Dim TotMinutes As Double
-        TotMinutes = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
+        Dim TotSeconds As Double
+        TotSeconds = IIf(RadioButtonA1.Checked, TimeSong1, TimeSong2)
         ' Position in seconds, in the same proportion as the pixel offset on the bar.
-        CurrentPositionPlayerSet = X_PosBar * TotMinutes / ProgressBarXsize
-        TimeRealSeconds = X_PosBar * TotMinutes / ProgressBarXsize
+        CurrentPositionPlayerSet = X_PosBar * TotSeconds / ProgressBarXsize
+        TimeRealSeconds = X_PosBar * TotSeconds / ProgressBarXsize
         Dim minuti As String
         Dim secondi As String
         minuti = Format((Int(TimeRealSeconds) \ 60), "0#")
@@ -320,7 +320,7 @@ Partial Public Class FormMainMidi
 
             ' The time is taken from the progress bar value, not from the pixel position, so it
             ' matches what the bar shows.
-            time_now = TotMinutes / ProgressBarPL1.Maximum * ProgressBarPL1.Value
+            time_now = TotSeconds / ProgressBarPL1.Maximum * ProgressBarPL1.Value
 
             ' Finds the first cue that starts after the current time. The cue in effect is the one
             ' before it. If no cue is later, the loop ends at UBound + 1, so the last cue is sent.

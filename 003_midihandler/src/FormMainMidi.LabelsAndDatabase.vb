@@ -61,7 +61,7 @@ Partial Public Class FormMainMidi
     Public Function CreateLabelPorts() As Int16
         Dim myFont As Font
         Dim PortLabel As Label
-        Dim nomeParly As String
+        Dim nomePorta As String
         Dim item_port As String
         Dim i As Int16
 
@@ -74,10 +74,10 @@ Partial Public Class FormMainMidi
         For Each item_port In System.IO.Ports.SerialPort.GetPortNames()
             PortLabel = New Label
 
-            nomeParly = FirstCharToUpper(item_port)
+            nomePorta = FirstCharToUpper(item_port)
 
-            PortLabel.Name = nomeParly
-            PortLabel.Text = nomeParly
+            PortLabel.Name = nomePorta
+            PortLabel.Text = nomePorta
 
             PortLabel.Font = myFont
             PortLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
