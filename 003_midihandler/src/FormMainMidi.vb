@@ -11,15 +11,10 @@ Partial Public Class FormMainMidi
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
-            ' Managed components are released only on an explicit Dispose (disposing True), not
-            ' from finalization. The container is Nothing when the designer added no components
-            ' that need it.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
         Finally
-            ' MyBase.Dispose sits in Finally so the base form still releases its handle and
-            ' controls even if disposing the container throws.
             MyBase.Dispose(disposing)
         End Try
     End Sub
@@ -71,9 +66,6 @@ Partial Public Class FormMainMidi
     Const sizeForm_H As Integer = 610
     Const WITH_ARROW As Integer = 11
     Const HEIGHT_ARROW As Integer = 14
-    ''' <summary>
-    ''' This constant has no As clause, so it takes the type of its literal, Integer.
-    ''' </summary>
     Const LEFT_MENU = 3
     Const LEFT_REC_FLASH As Integer = &H8D '141
     Const TOP_REC_FLASH As Integer = &H1EA '494
@@ -147,9 +139,6 @@ Partial Public Class FormMainMidi
     Dim firstByte As String = ""
     Dim SenderN As String = ""
     Dim codeMidi_old As String = ""
-    ''' <summary>
-    ''' This array has no initializer, so it is Nothing until it is assigned or ReDim'd.
-    ''' </summary>
     Dim array_plist() As String
     Dim PPlist_name_old As String = ""
     Dim PListModule_name_old As String = ""
@@ -168,18 +157,11 @@ Partial Public Class FormMainMidi
     Dim MouseX As UShort = Nothing
     Dim MouseY As UShort = Nothing
 
-    ''' <summary>
-    ''' On a value type, Nothing means the type's default, 0 or 0.0, not null. The same holds for
-    ''' every numeric field below that is initialised to Nothing.
-    ''' </summary>
     Dim TimeSong1 As Double = Nothing
     Dim TimeSong2 As Double = Nothing
 
     Protected lstDevices As ArrayList
 
-    ''' <summary>
-    ''' Protected makes this constant visible to derived forms as well as this class.
-    ''' </summary>
     Protected Const deviceSize As Integer = 32
     Protected hMidiIn As Integer
 
@@ -252,10 +234,6 @@ Partial Public Class FormMainMidi
     Dim num_ports As Short = Nothing
     Dim NumSong As Short = Nothing
 
-    ''' <summary>
-    ''' These arrays start as Nothing. Reading Length or an element before ReDim or assignment
-    ''' throws NullReferenceException.
-    ''' </summary>
     Public arrayMIDI() As String = Nothing
     Dim arrayIndexSong() As String
     Dim arrayMidiCode() As blkMIDI
@@ -290,10 +268,6 @@ Partial Public Class FormMainMidi
     Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As System.Windows.Forms.Keys) As Short
     Dim InCodeName As Boolean = False
 
-    ''' <summary>
-    ''' InitializeComponent creates every control field above. Any code that touches a control in
-    ''' the constructor must come after this call, because the fields are Nothing until then.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
