@@ -37,7 +37,7 @@ Public Class DeviceFixture
 End Class
 
 ''' <summary>
-''' The 003 jobs through FormMainMidi's own code, on the sample project that stubs/host makes under
+''' What 003 does, through FormMainMidi's own code, on the sample project that stubs/host makes under
 ''' $HOME, with the device stand-in at the far end of the port.
 ''' </summary>
 Public Class MidiTests
