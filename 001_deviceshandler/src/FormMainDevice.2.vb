@@ -1,5 +1,4 @@
 Imports System.IO
-Imports PMS_Support.ClassPMS_Support
 Imports System.Data.SQLite
 
 

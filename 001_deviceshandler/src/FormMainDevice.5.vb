@@ -1,6 +1,3 @@
-Imports PMS_SupportDLL.SupportGraphicDLL
-Imports PMS_SupportDLL.SupportFileDLL
-Imports PMS_SupportDLL.SupportStringDLL
 Imports System.Runtime.InteropServices
 Imports HandlerImgDLL
 Imports System.Data.SQLite

@@ -1,6 +1,5 @@
 Imports WMPLib
 Imports System.Drawing.Drawing2D
-Imports HandlerImgDLL.HandlerImg
 
 Public Class FormVideo
 
