@@ -220,7 +220,6 @@ Public Class FormImage
         ' Last pixel column and row. For 600x338 this gives 599 and 337.
         Dim xw As Integer = MyForm.Width - X - 1
         Dim yh As Integer = MyForm.Height - Y - 1
-        Dim CurveCenter As Drawing.Point
         Dim CurvePointF1 As Drawing.Point
         Dim CurvePointF2 As Drawing.Point
         Dim CurvePointF3 As Drawing.Point

@@ -34,7 +34,6 @@ Partial Public Class FormMainDevice
             MarkerName = .Name
 
             .BackColor = System.Drawing.Color.Transparent
-            Dim CollReadColorDep As System.Drawing.Color
 
 
             ' Any device number other than 1, 2 or 3 leaves the marker without an image, so a
@@ -614,7 +613,7 @@ Partial Public Class FormMainDevice
         'Scrive lo stato dell' automazione sul DB 
         '--------------------------------------------------------------------------------------------
         Dim DataBaseConnect As String
-        Dim id, val As Short
+        Dim val As Short
         Dim cols As Integer
 
         DataBaseConnect = "Data Source=" & PathP & NameP & ";Version=3;"
