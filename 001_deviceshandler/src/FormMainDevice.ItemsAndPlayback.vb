@@ -481,8 +481,8 @@ Partial Public Class FormMainDevice
         With ButtonRecFlash
             .Left = LEFT_REC_FLASH
             .Top = TOP_REC_FLASH
-            .Width = 20
-            .Height = 20
+            .Width = WITH_REC_FLASH
+            .Height = HEIGHT_REC_FLASH
             .BackgroundImage = classPMS.ImgByResources("REC", "ALL")
             ' DoEvents repaints the reset button at once, before the caller continues.
             My.Application.DoEvents()

@@ -6,7 +6,7 @@ Partial Public Class FormMainDevice
     Inherits Form
 
     Sub init_menu()
-        PanelMode.Top = 85
+        PanelMode.Top = TOP_PANEL_MODE
         PanelMode.Left = LEFT_PANELS
         ButtonMode_Manual.ForeColor = Color.White
         ButtonMode_Auto.ForeColor = Color.Lime
@@ -509,50 +509,50 @@ Partial Public Class FormMainDevice
     ''' </summary>
     Sub InitPicture_Tablet()
         With PictureBoxCornice1
-            .Location = New Point(T1_CORNICE_LEFT, 85)
+            .Location = New Point(T1_CORNICE_LEFT, T_CORNICE_TOP)
             .Size = New Size(T_CORNICE_WIDTH, T_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
         With PictureBoxCornice2
-            .Location = New Point(T2_CORNICE_LEFT, 85)
+            .Location = New Point(T2_CORNICE_LEFT, T_CORNICE_TOP)
             .Size = New Size(T_CORNICE_WIDTH, T_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
         With PictureBoxCornice3
-            .Location = New Point(T3_CORNICE_LEFT, 85)
+            .Location = New Point(T3_CORNICE_LEFT, T_CORNICE_TOP)
             .Size = New Size(T_CORNICE_WIDTH, T_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
         With PictureBoxCornice4
-            .Location = New Point(T4_CORNICE_LEFT, 85)
+            .Location = New Point(T4_CORNICE_LEFT, T_CORNICE_TOP)
             .Size = New Size(T_CORNICE_WIDTH, T_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
         With PictureBoxContent1
             .Location = New Point(T1_CONTENT_LEFT, T_CONTENT_TOP)
-            .Size = New Size(119, T_CONTENT_HEIGHT)
+            .Size = New Size(T_CONTENT_WIDTH, T_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
         With PictureBoxContent2
             .Location = New Point(T2_CONTENT_LEFT, T_CONTENT_TOP)
-            .Size = New Size(119, T_CONTENT_HEIGHT)
+            .Size = New Size(T_CONTENT_WIDTH, T_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
         With PictureBoxContent3
             .Location = New Point(T3_CONTENT_LEFT, T_CONTENT_TOP)
-            .Size = New Size(119, T_CONTENT_HEIGHT)
+            .Size = New Size(T_CONTENT_WIDTH, T_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
         With PictureBoxContent4
             .Location = New Point(T4_CONTENT_LEFT, T_CONTENT_TOP)
-            .Size = New Size(119, T_CONTENT_HEIGHT)
+            .Size = New Size(T_CONTENT_WIDTH, T_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
         End With
 
@@ -604,50 +604,50 @@ Partial Public Class FormMainDevice
     ''' </summary>
     Sub InitPicture_Image()
         With PictureBoxCornice1
-            .Location = New Point(80, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(I1_CORNICE_LEFT, I_CORNICE_TOP)
+            .Size = New Size(I_CORNICE_WIDTH, I_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With
         With PictureBoxCornice2
-            .Location = New Point(275, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(I2_CORNICE_LEFT, I_CORNICE_TOP)
+            .Size = New Size(I_CORNICE_WIDTH, I_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With
         With PictureBoxCornice3
-            .Location = New Point(470, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(I3_CORNICE_LEFT, I_CORNICE_TOP)
+            .Size = New Size(I_CORNICE_WIDTH, I_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With
         With PictureBoxCornice4
-            .Location = New Point(665, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(I4_CORNICE_LEFT, I_CORNICE_TOP)
+            .Size = New Size(I_CORNICE_WIDTH, I_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With
         With PictureBoxContent1
-            .Location = New Point(100, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(I1_CONTENT_LEFT, I_CONTENT_TOP)
+            .Size = New Size(I_CONTENT_WIDTH, I_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With
         With PictureBoxContent2
-            .Location = New Point(295, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(I2_CONTENT_LEFT, I_CONTENT_TOP)
+            .Size = New Size(I_CONTENT_WIDTH, I_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With
         With PictureBoxContent3
-            .Location = New Point(490, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(I3_CONTENT_LEFT, I_CONTENT_TOP)
+            .Size = New Size(I_CONTENT_WIDTH, I_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With
         With PictureBoxContent4
-            .Location = New Point(685, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(I4_CONTENT_LEFT, I_CONTENT_TOP)
+            .Size = New Size(I_CONTENT_WIDTH, I_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage
             My.Application.DoEvents()
         End With

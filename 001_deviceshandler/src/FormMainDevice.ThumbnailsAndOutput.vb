@@ -64,64 +64,64 @@ Partial Public Class FormMainDevice
         ' Frames are 185 x 150 and start 195 px apart. Each content box and its player share one
         ' 145 x 100 rectangle, 20 px right of and 29 px below the frame's corner.
         With PictureBoxCornice1
-            .Location = New Point(80, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(V1_CORNICE_LEFT, V_CORNICE_TOP)
+            .Size = New Size(V_CORNICE_WIDTH, V_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
         End With
         With AxWindowsMediaPlayerP1
-            .Location = New Point(100, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V1_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
         End With
         With PictureBoxCornice2
-            .Location = New Point(275, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(V2_CORNICE_LEFT, V_CORNICE_TOP)
+            .Size = New Size(V_CORNICE_WIDTH, V_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
         End With
         With AxWindowsMediaPlayerP2
-            .Location = New Point(295, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V2_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
         End With
         With PictureBoxCornice3
-            .Location = New Point(470, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(V3_CORNICE_LEFT, V_CORNICE_TOP)
+            .Size = New Size(V_CORNICE_WIDTH, V_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
         End With
         With AxWindowsMediaPlayerP3
-            .Location = New Point(490, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V3_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
         End With
         With PictureBoxCornice4
-            .Location = New Point(665, 100)
-            .Size = New Size(185, 150)
+            .Location = New Point(V4_CORNICE_LEFT, V_CORNICE_TOP)
+            .Size = New Size(V_CORNICE_WIDTH, V_CORNICE_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
         End With
         With AxWindowsMediaPlayerP4
-            .Location = New Point(685, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V4_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
         End With
 
 
         With PictureBoxContent1
-            .Location = New Point(100, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V1_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
             My.Application.DoEvents()
         End With
         With PictureBoxContent2
-            .Location = New Point(295, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V2_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
             My.Application.DoEvents()
         End With
         With PictureBoxContent3
-            .Location = New Point(490, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V3_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
             My.Application.DoEvents()
         End With
         With PictureBoxContent4
-            .Location = New Point(685, 129)
-            .Size = New Size(145, 100)
+            .Location = New Point(V4_CONTENT_LEFT, V_CONTENT_TOP)
+            .Size = New Size(V_CONTENT_WIDTH, V_CONTENT_HEIGHT)
             .SizeMode = PictureBoxSizeMode.StretchImage  'or .StretchImage or .CenterImage or . Zoom
             My.Application.DoEvents()
         End With
