@@ -79,7 +79,7 @@ Public Class FormImage
         ArrotondaFormGen(Me)
     End Sub
 
-    Private Sub PictureBox2_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseDown
+    Private Sub PictureBoxContents_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             DragEnabled = True
             ' Keeps the grab point under the cursor. With the cursor at 300 and Left at 100,
@@ -93,18 +93,18 @@ Public Class FormImage
 
     End Sub
 
-    Private Sub PictureBox2_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseMove
+    Private Sub PictureBoxContents_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseMove
         If (DragEnabled) Then
             Me.Left = System.Windows.Forms.Cursor.Position.X - Me.MouseX
             Me.Top = System.Windows.Forms.Cursor.Position.Y - Me.MouseY
         End If
     End Sub
 
-    Private Sub PictureBox2_MouseUp(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseUp
+    Private Sub PictureBoxContents_MouseUp(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseUp
         DragEnabled = False
     End Sub
 
-    Private Sub PictureBox2_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseDoubleClick
+    Private Sub PictureBoxContents_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseDoubleClick
     End Sub
 
     Private Sub PictureBoxContents_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel

@@ -383,7 +383,7 @@ Partial Public Class FormMainDevice
 
     End Sub
     '--------------------------------------------------------------------------------------------
-    Private Sub AxWindowsMediaPlayerP1_MouseMoveEvent(ByVal sender As Object, ByVal e As AxWMPLib._WMPOCXEvents_MouseMoveEvent) Handles AxWindowsMediaPlayerP1.MouseMoveEvent, AxWindowsMediaPlayerP2.MouseMoveEvent, AxWindowsMediaPlayerP3.MouseMoveEvent, AxWindowsMediaPlayerP4.MouseMoveEvent
+    Private Sub AxWindowsMediaPlayerP_MouseMoveEvent(ByVal sender As Object, ByVal e As AxWMPLib._WMPOCXEvents_MouseMoveEvent) Handles AxWindowsMediaPlayerP1.MouseMoveEvent, AxWindowsMediaPlayerP2.MouseMoveEvent, AxWindowsMediaPlayerP3.MouseMoveEvent, AxWindowsMediaPlayerP4.MouseMoveEvent
         '--------------------------------------------------------------------------------------------
         'Gestisce la visualizzazione della cornice di MediaPlayer quando il cursore passa sulla finestra
         '--------------------------------------------------------------------------------------------

@@ -6,12 +6,12 @@ Public Class FormMsg
     Private MouseY As UInt16 = 0
     Dim classPMS As New HandlerImgDLL.ClassPMS()
     Dim ClassPMS_Support As New PMS_SupportDLL.ClassPMS_Support
-    Private Sub FormEdit_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FormMsg_Load(sender As Object, e As EventArgs) Handles Me.Load
         init()
     End Sub
 
 
-#Region "Gestione Drag Edit_Label"
+#Region "Gestione Drag LabelMsg"
     ''' <summary>
     ''' The label covers much of the form, so it starts and ends the same drag as the form itself
     ''' and shares DragEnabled.
@@ -36,29 +36,29 @@ Public Class FormMsg
 #End Region
 
 #Region "Gestione Drag Form"
-    Private Sub FormEdit_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
+    Private Sub FormMsg_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
         DragEnabled = True
         MouseX = Cursor.Position.X - Left
         MouseY = Cursor.Position.Y - Top
     End Sub
-    Private Sub FormEdit_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+    Private Sub FormMsg_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
         If DragEnabled Then Left = Cursor.Position.X - MouseX : Top = Cursor.Position.Y - MouseY
     End Sub
-    Private Sub FormEdit_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
+    Private Sub FormMsg_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
         DragEnabled = False
     End Sub
 #End Region
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.Click
+    Private Sub ButtonYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.Click
         DialogResult = Windows.Forms.DialogResult.Yes
         Close()
     End Sub
-    Private Sub btnExit_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseEnter
+    Private Sub ButtonYes_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseEnter
         ' The hover skin is swapped back on MouseLeave to the image set in init.
         ButtonYes.BackgroundImage = classPMS.ImgByResources("YES_ON", "ALL")
     End Sub
 
-    Private Sub btnExit_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseLeave
+    Private Sub ButtonYes_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseLeave
         ButtonYes.BackgroundImage = classPMS.ImgByResources("YES", "ALL")
     End Sub
 
@@ -74,15 +74,15 @@ Public Class FormMsg
         ButtonNo.BackgroundImage = classPMS.ImgByResources("NO", "ALL")
     End Sub
 
-    Private Sub btnAbort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         DialogResult = Windows.Forms.DialogResult.Cancel
         Close()
     End Sub
-    Private Sub btnAbort_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseEnter
+    Private Sub ButtonCancel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseEnter
         ButtonCancel.BackgroundImage = classPMS.ImgByResources("CANCEL_ON", "ALL")
     End Sub
 
-    Private Sub btnAbort_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseLeave
+    Private Sub ButtonCancel_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseLeave
         ButtonCancel.BackgroundImage = classPMS.ImgByResources("CANCEL", "ALL")
     End Sub
 

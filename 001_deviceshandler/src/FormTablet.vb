@@ -185,13 +185,13 @@ Public Class FormTablet
     'FINE proprietà FORM 
 
     'gestione bottone min-max-close
-    Private Sub Button1_MouseEnter(sender As Object, e As EventArgs) Handles ButtonMinimize.MouseEnter
+    Private Sub ButtonMinimize_MouseEnter(sender As Object, e As EventArgs) Handles ButtonMinimize.MouseEnter
         ButtonMinimize.BackgroundImage = ClassPMS.ImgByResources("MINIMIZE_ON", "ALL")
     End Sub
-    Private Sub Button1_MouseLeave(sender As Object, e As EventArgs) Handles ButtonMinimize.MouseLeave
+    Private Sub ButtonMinimize_MouseLeave(sender As Object, e As EventArgs) Handles ButtonMinimize.MouseLeave
         ButtonMinimize.BackgroundImage = ClassPMS.ImgByResources("MINIMIZE", "ALL")
     End Sub
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonMinimize.Click
+    Private Sub ButtonMinimize_Click(sender As Object, e As EventArgs) Handles ButtonMinimize.Click
         Me.WindowState = FormWindowState.Minimized
     End Sub
 

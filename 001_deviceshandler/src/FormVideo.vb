@@ -156,7 +156,7 @@ Public Class FormVideo
 #End Region
 
 #Region "PICTURE BOX FLOATING"
-    Private Sub PictureBoxImagine_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseDown
+    Private Sub PictureBoxContents_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseDown
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             DragEnabled = True
             MouseX = CType(Cursor.Position.X - Me.Left, UInt16)
@@ -164,16 +164,16 @@ Public Class FormVideo
         ElseIf e.Button = System.Windows.Forms.MouseButtons.Right Then
         End If
     End Sub
-    Private Sub PictureBoxImagine_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseMove
+    Private Sub PictureBoxContents_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseMove
         If DragEnabled = True Then
             Me.Left = Cursor.Position.X - MouseX
             Me.Top = Cursor.Position.Y - MouseY
         End If
     End Sub
-    Private Sub PictureBoxImagine_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseUp
+    Private Sub PictureBoxContents_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxContents.MouseUp
         DragEnabled = False
     End Sub
-    Private Sub PictureBoxImagine_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
+    Private Sub PictureBoxContents_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
     End Sub
     Private Sub PictureBoxCornice_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxCornice.MouseDoubleClick
 
