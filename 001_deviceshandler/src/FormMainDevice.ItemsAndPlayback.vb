@@ -25,9 +25,9 @@ Partial Public Class FormMainDevice
         PixelLength = 0
         LeftMaxMarkerBar = ProgressBarPL1.Left + ProgressBarXsize
 
-        Dim MyCirclePicPic1 As New PictureBox
+        Dim MarkerPicture As New PictureBox
 
-        With MyCirclePicPic1
+        With MarkerPicture
             ' The name is returned through MarkerName so the caller can find this control later.
             ' clearControlsLbl matches names by substring.
             .Name = "MarkPicture" & indexProgress.ToString
@@ -63,7 +63,7 @@ Partial Public Class FormMainDevice
             .Height = HeightMarkerBar
 
             ' The marker is added to the form itself and stays there until it is removed by name.
-            Me.Controls.Add(MyCirclePicPic1)
+            Me.Controls.Add(MarkerPicture)
 
             'Set the access to the event handler
             AddHandler .MouseDown, AddressOf Mark_MouseClick
