@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' The devices handler's jobs, driven through FormMainDevice's own handlers on the sample project
+''' What the devices handler does, driven through FormMainDevice's own handlers on the sample project
 ''' that the host stand-in makes (song 1 of playlist 1: 12 s; device 1 tablet pages red, green and blue
 ''' recorded at 0, 4 and 8 s; device 2 images; device 3 videos).
 ''' </summary>
@@ -124,7 +124,7 @@ Public Class DevicesTests
     Private Shared ReadOnly Blue As Color = Color.FromArgb(40, 60, 200)
 
     <Fact>
-    Public Sub Job1_StartsAtTheLastPlaylistSongAndDevice()
+    Public Sub StartsAtTheLastPlaylistSongAndDevice()
         Run("--playlist 1 --song 2 --device 3", "", Sub(main)
                                                      Assert.Equal("Second Song", Ctl(main, "LabelSongName").Text)
                                                      Assert.Equal("3", Ctl(main, "LabelNDevice").Text)
@@ -135,7 +135,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job2_SideMenuSetsModeAudioFloatAndPlaylist()
+    Public Sub SideMenuSetsModeAudioFloatAndPlaylist()
         Run("", "", Sub(main)
                         Fire(main, "ButtonMenu_MouseEnter", Ctl(main, "ButtonFloat"), EventArgs.Empty)
                         Assert.True(Ctl(main, "PanelFloat").Visible)
@@ -153,7 +153,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job3_PlayShowsEachRecordedItemWhenItsTimeComes()
+    Public Sub PlayShowsEachRecordedItemWhenItsTimeComes()
         Run("", "", Sub(main)
                         Click(main, "ButtonFloat_Yes")
                         Click(main, "ProgressBarPL1", x:=CInt(Field(main, "ProgressBarXsize") * 3.5 / 12))
@@ -169,7 +169,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job4_BackAndNextSong()
+    Public Sub BackAndNextSong()
         Run("", "", Sub(main)
                         Click(main, "ButtonNextSong")
                         Assert.Equal("Second Song", Ctl(main, "LabelSongName").Text)
@@ -198,7 +198,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job5_SeekShowsTheItemAtTheClickedTime()
+    Public Sub SeekShowsTheItemAtTheClickedTime()
         Run("", "", Sub(main)
                         Click(main, "ButtonFloat_Yes")
                         Click(main, "ProgressBarPL1", x:=CInt(Field(main, "ProgressBarXsize") * 0.75))
@@ -216,7 +216,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job6_ScrollPastTheFirstPageAndClickAThumbnail()
+    Public Sub ScrollPastTheFirstPageAndClickAThumbnail()
         Run("", "INSERT INTO devicedata (IdSong, DeviceType, DeviceNum, CodeFileName, FileName) VALUES (1, 'T', 1, 'S0001T1004', 'Tablet/page1.png')",
             Sub(main)
                 Click(main, "ButtonFloat_Yes")
@@ -242,7 +242,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job7_SwitchDevicesInARing()
+    Public Sub SwitchDevicesInARing()
         Run("", "", Sub(main)
                         Fire(main, "btnDevice_MouseClick", Ctl(main, "btnNextDevice"), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                         Assert.Equal("2", Ctl(main, "LabelNDevice").Text)
@@ -266,7 +266,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job8_RecordingLandsInDeviceSequence()
+    Public Sub RecordingLandsInDeviceSequence()
         Run("", "", Sub(main)
                         AnswerYes()
                         Click(main, "ButtonRecFlash")
@@ -287,7 +287,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job9_DragNudgeAndDeleteMarkers()
+    Public Sub DragNudgeAndDeleteMarkers()
         Run("", "", Sub(main)
                         Dim mark = Ctl(main, "MarkPicture0")
                         Cursor.Position = mark.PointToScreen(New Point(2, 2))
@@ -329,7 +329,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job10_FloatingWindowShowsMovesAndHides()
+    Public Sub FloatingWindowShowsMovesAndHides()
         Run("", "", Sub(main)
                         Click(main, "ButtonFloat_Yes")
                         Fire(main, "PictureBoxContent_Click", Ctl(main, "PictureBoxContent3"), EventArgs.Empty)
@@ -380,7 +380,7 @@ Public Class DevicesTests
     End Sub
 
     <Fact>
-    Public Sub Job11_DragAndSideMenu()
+    Public Sub DragAndSideMenu()
         Run("", "", Sub(main)
                         Dim left = main.Left
                         Cursor.Position = New Point(main.Left + 300, main.Top + 20)
