@@ -232,11 +232,8 @@ Partial Public Class FormMainDevice
         '--------------------------------------------------------------------------------------------
         'Inserisce nella array sequence collezione di oggeti rappresentati i blk eseguiti 
         '--------------------------------------------------------------------------------------------
-        Dim TimeFromStart As Double
-        Dim CodeFileName As String
         Dim NameMark As String
         Dim x_marker As Double
-        Dim SubCodeFileName As String
 
         ' Once a recording has moved past zero and is not playing, thumbnail clicks are ignored.
         If PlayPressed = False And RecPressed = True And ProgressBarPL1.Value > 0 Then Exit Sub
@@ -279,10 +276,9 @@ Partial Public Class FormMainDevice
                 ArraySequence(0).IdSong = 0
                 ArraySequence(0).DeviceType = DeviceType
                 ArraySequence(0).DeviceNum = DeviceNum
-                CodeFileName = arrayThumbnail(PointerThumb).CodeFileName
                 ' The code is the first 7 characters plus the two-digit index, so index 0 gives
                 ' "01". Substring throws if the thumbnail code is shorter than 7 characters.
-                ArraySequence(0).CodeFileName = CodeFileName.Substring(0, 7) & Format(indexMarker + 1, "0#")
+                ArraySequence(0).CodeFileName = arrayThumbnail(PointerThumb).CodeFileName.Substring(0, 7) & Format(indexMarker + 1, "0#")
                 ArraySequence(0).FileName = arrayThumbnail(PointerThumb).FileName
                 ArraySequence(0).TimeFromStart = 0
                 ArraySequence(0).x_marker = ProgressBarPL1.Left
@@ -308,11 +304,9 @@ Partial Public Class FormMainDevice
                     ArraySequence(indexMarker).DeviceType = DeviceType
                     ArraySequence(indexMarker).DeviceNum = DeviceNum
 
-                    SubCodeFileName = arrayThumbnail(PointerThumb).CodeFileName
-                    ArraySequence(indexMarker).CodeFileName = SubCodeFileName.Substring(0, 7) & ClassPMS_Support.HEX32(indexMarker + 1, 2)
+                    ArraySequence(indexMarker).CodeFileName = arrayThumbnail(PointerThumb).CodeFileName.Substring(0, 7) & ClassPMS_Support.HEX32(indexMarker + 1, 2)
                     ArraySequence(indexMarker).FileName = arrayThumbnail(PointerThumb).FileName
-                    TimeFromStart = Math.Round(CurrentPositionPlayerSet * 10)
-                    ArraySequence(indexMarker).TimeFromStart = TimeFromStart
+                    ArraySequence(indexMarker).TimeFromStart = Math.Round(CurrentPositionPlayerSet * 10)
                     ArraySequence(indexMarker).x_marker = x_marker
 
                     ArraySequence(indexMarker).NameMark = NameMark
@@ -336,9 +330,6 @@ Partial Public Class FormMainDevice
     'Tablet: apre l'immagine del tablet sul monitor esterno 
     'La funzione serve a definire qualeforma aprire e gestisce l'avanzamento sequenziale sul device
     Public Sub OpenFloatForm()
-        Dim pathFileCT As String
-        Dim pathFileCI As String
-        Dim pathFileCV As String
 
 
         ' PointerThumb must be a valid thumbnail index before anything is opened.
@@ -347,18 +338,15 @@ Partial Public Class FormMainDevice
         If DeviceType = "T" Then
             ' The tablet path is relative to pathProject, while the image and video paths are used
             ' as stored.
-            pathFileCT = pathProject & arrayThumbnail(PointerThumb).FileName
-            OutFloatTablet(pathFileCT)
+            OutFloatTablet(pathProject & arrayThumbnail(PointerThumb).FileName)
             'Apre il form delle immagommi cliccate
 
         ElseIf DeviceType = "I" Then
             'Immagine
-            pathFileCI = arrayThumbnail(PointerThumb).FileName
-            OutFloatImage(pathFileCI)
+            OutFloatImage(arrayThumbnail(PointerThumb).FileName)
         ElseIf DeviceType = "V" Then
             'Video o immagine al parziale secondo il valore FullScreenVideo di FormMainDevice
-            pathFileCV = arrayThumbnail(PointerThumb).FileName
-            OutFloatVideo(pathFileCV, "VIDEO")
+            OutFloatVideo(arrayThumbnail(PointerThumb).FileName, "VIDEO")
 
             ' This inverts the slot-to-thumbnail mapping in ContentClick. Example:
             ' indexPictureScroll 5 and PointerThumb 6 give slot 3, so P3 plays. A thumbnail

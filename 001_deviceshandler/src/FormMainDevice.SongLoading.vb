@@ -237,9 +237,7 @@ Partial Public Class FormMainDevice
         Value_T = FillThumbAll(pathProject, nameProject, DeviceType, DeviceNum)
         If Value_T > 0 Then
             indexPictureScroll = 1
-            Dim TrovatoSeq As Short
-            TrovatoSeq = fillStructureSequence(pathProject, nameProject)
-            If TrovatoSeq > 0 Then
+            If fillStructureSequence(pathProject, nameProject) > 0 Then
                 markerCreate()
             Else
                 ' Setting this to Nothing is what backPosition tests to fall back to the thumbnail
@@ -299,33 +297,21 @@ Partial Public Class FormMainDevice
             ' is shown instead.
             If Not IsNothing(ArraySequence) Then
                 If DeviceType = "T" Then
-                    Dim Path As String
                     ' Tablet items get pathProject in front of the file name, while image and
                     ' video file names are passed as they are.
-                    Path = pathProject & ArraySequence(0).FileName
-                    OutFloatTablet(Path)
+                    OutFloatTablet(pathProject & ArraySequence(0).FileName)
                 ElseIf DeviceType = "I" Then
-                    Dim FileName As String
-                    FileName = ArraySequence(0).FileName
-                    OutFloatImage(FileName)
+                    OutFloatImage(ArraySequence(0).FileName)
                 ElseIf DeviceType = "V" Then
-                    Dim FileName As String
-                    FileName = ArraySequence(0).FileName
-                    OutFloatVideo(FileName, "VIDEO")
+                    OutFloatVideo(ArraySequence(0).FileName, "VIDEO")
                 End If
             Else
                 If DeviceType = "T" Then
-                    Dim Path As String
-                    Path = pathProject & arrayThumbnail(0).FileName
-                    OutFloatTablet(Path)
+                    OutFloatTablet(pathProject & arrayThumbnail(0).FileName)
                 ElseIf DeviceType = "I" Then
-                    Dim FileName As String
-                    FileName = arrayThumbnail(0).FileName
-                    OutFloatImage(FileName)
+                    OutFloatImage(arrayThumbnail(0).FileName)
                 ElseIf DeviceType = "V" Then
-                    Dim FileName As String
-                    FileName = arrayThumbnail(0).FileName
-                    OutFloatVideo(FileName, "VIDEO")
+                    OutFloatVideo(arrayThumbnail(0).FileName, "VIDEO")
                 End If
 
             End If
@@ -397,11 +383,8 @@ Partial Public Class FormMainDevice
         indicePLSong = arrayIndexSong(IndexArrayIdSong)
         initSongDevices(indicePL, indicePLSong, DeviceNum)
 
-        Dim NtoPlay As Short
-
-        NtoPlay = CalNumThumb(pathProject, nameProject, idSong, DeviceNum)
         ' A song with no thumbnails for this device still loads, with a warning.
-        If NtoPlay = 0 Then
+        If CalNumThumb(pathProject, nameProject, idSong, DeviceNum) = 0 Then
             outLabelWarning(LabelWarning, True, THUMB_EQ_0, True, 3000, False)
         End If
 
@@ -447,9 +430,7 @@ Partial Public Class FormMainDevice
         indicePLSong = arrayIndexSong(IndexArrayIdSong)
         initSongDevices(indicePL, indicePLSong, DeviceNum)
 
-        Dim NtoPlay As Short
-        NtoPlay = CalNumThumb(pathProject, nameProject, idSong, DeviceNum)
-        If NtoPlay = 0 Then
+        If CalNumThumb(pathProject, nameProject, idSong, DeviceNum) = 0 Then
             outLabelWarning(LabelWarning, True, THUMB_EQ_0, True, 3000, False)
         End If
 
@@ -486,9 +467,7 @@ Partial Public Class FormMainDevice
         Value_T = FillThumbAll(pathProject, nameProject, DeviceType, DeviceNum)
         If Value_T > 0 Then
             indexPictureScroll = 1
-            Dim TrovatoSeq As Short
-            TrovatoSeq = fillStructureSequence(pathProject, nameProject)
-            If TrovatoSeq > 0 Then
+            If fillStructureSequence(pathProject, nameProject) > 0 Then
                 markerCreate()
             Else
                 ArraySequence = Nothing
@@ -582,9 +561,7 @@ Partial Public Class FormMainDevice
         Value_T = FillThumbAll(pathProject, nameProject, DeviceType, DeviceNum)
         If Value_T > 0 Then
             indexPictureScroll = 1
-            Dim TrovatoSeq As Short
-            TrovatoSeq = fillStructureSequence(pathProject, nameProject)
-            If TrovatoSeq > 0 Then
+            If fillStructureSequence(pathProject, nameProject) > 0 Then
                 markerCreate()
             Else
                 ArraySequence = Nothing

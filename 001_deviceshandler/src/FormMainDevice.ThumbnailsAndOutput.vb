@@ -26,7 +26,6 @@ Partial Public Class FormMainDevice
         Dim TotalTimesecond As String
         Dim fillTotTime As Double
         Dim ThumbEsistenti As Short
-        Dim SequenceEsistente As Short
         indexPictureScroll = 0
         PointerThumb = 0
         ' The total time of song A or song B is chosen by RadioButtonA1.
@@ -41,10 +40,9 @@ Partial Public Class FormMainDevice
         indexPictureScroll = 1
         ThumbEsistenti = FillThumbAll(PathProject, NameProject, DeviceType, DeviceNum)
         If ThumbEsistenti > 0 Then
-            SequenceEsistente = fillStructureSequence(PathProject, NameProject)
             ' A non-positive sequence count sets ArraySequence to Nothing, and SetAllPosition then
             ' skips the cue lookup.
-            If SequenceEsistente > 0 Then
+            If fillStructureSequence(PathProject, NameProject) > 0 Then
                 markerCreate()
             Else
                 ArraySequence = Nothing
@@ -340,9 +338,6 @@ Partial Public Class FormMainDevice
         Dim media1 As Double
         Dim TimeFromStartDecimal As Double
         Dim ptrPlayer1 As Short
-        Dim pathMedia As String
-        Dim fileimg As String
-        Dim Filevideo As String
 
 
         Dim MinMet As String = ""
@@ -384,14 +379,11 @@ Partial Public Class FormMainDevice
             ' only the warning is shown.
             If i > 0 Then
                 If DeviceType = "T" Then
-                    pathMedia = PathProject & ArraySequence(i - 1).FileName
-                    OutFloatTablet(pathMedia)
+                    OutFloatTablet(PathProject & ArraySequence(i - 1).FileName)
                 ElseIf DeviceType = "I" Then
-                    fileimg = ArraySequence(i - 1).FileName
-                    OutFloatImage(fileimg)
+                    OutFloatImage(ArraySequence(i - 1).FileName)
                 ElseIf DeviceType = "V" Then
-                    Filevideo = ArraySequence(i - 1).FileName
-                    OutFloatVideo(Filevideo)
+                    OutFloatVideo(ArraySequence(i - 1).FileName)
                     ' Rempositioning Player
                     For ptrPlayer1 = 0 To UBound(arrayThumbnail)
                         If ArraySequence(i - 1).FileName = arrayThumbnail(ptrPlayer1).FileName Then
