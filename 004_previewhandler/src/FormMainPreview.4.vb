@@ -2,7 +2,6 @@ Imports System.IO.Ports
 
 Imports System.IO
 Imports HandlerImgDLL
-Imports PMS_Support
 Imports System.Drawing.Imaging
 Imports CoreAudioApi
 

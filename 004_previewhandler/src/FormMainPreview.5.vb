@@ -1,9 +1,7 @@
 Imports System.Math
 Imports System.IO
 Imports System.Threading.Thread
-Imports System.Data.SqlClient
 Imports System.Runtime.InteropServices
-Imports System.Data.OleDb
 Imports System.Security
 Imports Microsoft.Win32
 Imports HandlerImgDLL

@@ -1,6 +1,4 @@
 Imports HandlerImgDLL.Panel_Image_Loader
-Imports PMS_SupportDLL.ClassConst
-Imports PMS_SupportDLL.ClassPMS
 Imports System.Threading
 Imports System.Data.SQLite
 Imports AxWMPLib

@@ -1,8 +1,6 @@
 Option Explicit On
 
 Imports System.Media
-Imports System.Data.Sql
-Imports System.Data.SqlClient
 Imports System.Data.SQLite
 Imports System.IO.Ports
 Imports CoreAudioApi
