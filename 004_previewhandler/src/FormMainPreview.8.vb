@@ -436,14 +436,14 @@ Partial Public Class FormMainPreview
     End Sub
 
     ''' <summary>
-    ''' This maps a marker's Left onto 0 to LeftCheck_d1 across its travel range: the left limit
-    ''' gives 0 and the right limit gives LeftCheck_d1. Equal limits would divide by zero.
+    ''' This maps a marker's Left onto 0 to 100 across its travel range: the left limit
+    ''' gives 0 and the right limit gives 100. Equal limits would divide by zero.
     ''' </summary>
     Public Function ConvertiLeft(SD As String, LeftSD As Integer) As Integer
         If SD = "S" Then
-            Return CInt(LeftCheck_d1 * (LeftSD - Limite1_Sn) / (Limite2_Sn - Limite1_Sn))
+            Return CInt(100 * (LeftSD - Limite1_Sn) / (Limite2_Sn - Limite1_Sn))
         Else
-            Return CInt(LeftCheck_d1 * (LeftSD - Limite1_Dx) / (Limite2_Dx - Limite1_Dx))
+            Return CInt(100 * (LeftSD - Limite1_Dx) / (Limite2_Dx - Limite1_Dx))
         End If
     End Function
 

@@ -260,7 +260,7 @@ Partial Class FormMainPreview
         '
         'ProgressBarPL1
         '
-        Me.ProgressBarPL1.Location = New System.Drawing.Point(CONTENUTO_TABLET1_LEFT, 325)
+        Me.ProgressBarPL1.Location = New System.Drawing.Point(140, 325)
         Me.ProgressBarPL1.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
         Me.ProgressBarPL1.Name = "ProgressBarPL1"
         Me.ProgressBarPL1.Size = New System.Drawing.Size(625, 12)
@@ -287,7 +287,7 @@ Partial Class FormMainPreview
         Me.LinkLabel1.LinkColor = System.Drawing.Color.White
         Me.LinkLabel1.Location = New System.Drawing.Point(157, 497)
         Me.LinkLabel1.Name = "LinkLabel1"
-        Me.LinkLabel1.Size = New System.Drawing.Size(80, AB_DELTA_LEFT)
+        Me.LinkLabel1.Size = New System.Drawing.Size(80, 13)
         Me.LinkLabel1.TabIndex = 116
         Me.LinkLabel1.TabStop = True
         Me.LinkLabel1.Text = "WWW.PREVIEWSITE.EXAMPLE"
@@ -297,7 +297,7 @@ Partial Class FormMainPreview
         '
         Me.LabelDevice1NoLoad.BackColor = System.Drawing.Color.Transparent
         Me.LabelDevice1NoLoad.Font = New System.Drawing.Font("Arial", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelDevice1NoLoad.ForeColor = System.Drawing.Color.FromArgb(TOP_PANEL_PLIST, 201, 255)
+        Me.LabelDevice1NoLoad.ForeColor = System.Drawing.Color.FromArgb(97, 201, 255)
         Me.LabelDevice1NoLoad.Location = New System.Drawing.Point(217, 239)
         Me.LabelDevice1NoLoad.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.LabelDevice1NoLoad.Name = "LabelDevice1NoLoad"
@@ -311,7 +311,7 @@ Partial Class FormMainPreview
         '
         Me.LabelDevice2NoLoad.BackColor = System.Drawing.Color.Transparent
         Me.LabelDevice2NoLoad.Font = New System.Drawing.Font("Arial", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelDevice2NoLoad.ForeColor = System.Drawing.Color.FromArgb(TOP_PANEL_PLIST, 201, 255)
+        Me.LabelDevice2NoLoad.ForeColor = System.Drawing.Color.FromArgb(97, 201, 255)
         Me.LabelDevice2NoLoad.Location = New System.Drawing.Point(415, 226)
         Me.LabelDevice2NoLoad.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.LabelDevice2NoLoad.Name = "LabelDevice2NoLoad"
@@ -325,7 +325,7 @@ Partial Class FormMainPreview
         '
         Me.LabelDevice3NoLoad.BackColor = System.Drawing.Color.Transparent
         Me.LabelDevice3NoLoad.Font = New System.Drawing.Font("Arial", 12.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelDevice3NoLoad.ForeColor = System.Drawing.Color.FromArgb(TOP_PANEL_PLIST, 201, 255)
+        Me.LabelDevice3NoLoad.ForeColor = System.Drawing.Color.FromArgb(97, 201, 255)
         Me.LabelDevice3NoLoad.Location = New System.Drawing.Point(677, 226)
         Me.LabelDevice3NoLoad.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.LabelDevice3NoLoad.Name = "LabelDevice3NoLoad"
@@ -416,7 +416,7 @@ Partial Class FormMainPreview
         Me.PictureBoxVuMeter1.Location = New System.Drawing.Point(707, 373)
         Me.PictureBoxVuMeter1.Name = "PictureBoxVuMeter1"
         Me.PictureBoxVuMeter1.Size = New System.Drawing.Size(14, 135)
-        Me.PictureBoxVuMeter1.TabIndex = CONTENUTO_VIDEO_TOP
+        Me.PictureBoxVuMeter1.TabIndex = 118
         Me.PictureBoxVuMeter1.TabStop = False
         '
         'btnPrevSong
@@ -565,7 +565,7 @@ Partial Class FormMainPreview
         Me.btnPlayPause.Margin = New System.Windows.Forms.Padding(0)
         Me.btnPlayPause.Name = "btnPlayPause"
         Me.btnPlayPause.Size = New System.Drawing.Size(76, 76)
-        Me.btnPlayPause.TabIndex = LeftCheck_d1
+        Me.btnPlayPause.TabIndex = 100
         Me.btnPlayPause.UseVisualStyleBackColor = False
         '
         'PictureBoxVuMeter2
@@ -584,7 +584,7 @@ Partial Class FormMainPreview
         Me.PictureBoxDevice3Contens.Location = New System.Drawing.Point(738, 68)
         Me.PictureBoxDevice3Contens.Name = "PictureBoxDevice3Contens"
         Me.PictureBoxDevice3Contens.Size = New System.Drawing.Size(59, 73)
-        Me.PictureBoxDevice3Contens.TabIndex = CONTENUTO_TABLET_TOP
+        Me.PictureBoxDevice3Contens.TabIndex = 95
         Me.PictureBoxDevice3Contens.TabStop = False
         '
         'PictureBoxDevice2Contens
@@ -608,7 +608,7 @@ Partial Class FormMainPreview
         'PictureBoxNoV1
         '
         Me.PictureBoxNoV1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.PictureBoxNoV1.Location = New System.Drawing.Point(248, CORNICE_TABLET_WIDTH)
+        Me.PictureBoxNoV1.Location = New System.Drawing.Point(248, 170)
         Me.PictureBoxNoV1.Name = "PictureBoxNoV1"
         Me.PictureBoxNoV1.Size = New System.Drawing.Size(96, 49)
         Me.PictureBoxNoV1.TabIndex = 93
@@ -667,7 +667,7 @@ Partial Class FormMainPreview
         Me.LabelWarning.ForeColor = System.Drawing.Color.Yellow
         Me.LabelWarning.Location = New System.Drawing.Point(589, 583)
         Me.LabelWarning.Name = "LabelWarning"
-        Me.LabelWarning.Size = New System.Drawing.Size(279, AB_DELTA_LEFT)
+        Me.LabelWarning.Size = New System.Drawing.Size(279, 13)
         Me.LabelWarning.TabIndex = 128
         Me.LabelWarning.Text = "-"
         Me.LabelWarning.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -684,7 +684,7 @@ Partial Class FormMainPreview
         Me.LabelCover1.ForeColor = System.Drawing.Color.Lime
         Me.LabelCover1.Location = New System.Drawing.Point(207, 298)
         Me.LabelCover1.Name = "LabelCover1"
-        Me.LabelCover1.Size = New System.Drawing.Size(61, AB_DELTA_LEFT)
+        Me.LabelCover1.Size = New System.Drawing.Size(61, 13)
         Me.LabelCover1.TabIndex = 132
         Me.LabelCover1.Text = "cover page"
         Me.LabelCover1.Visible = False
@@ -696,7 +696,7 @@ Partial Class FormMainPreview
         Me.LabelCover2.ForeColor = System.Drawing.Color.Lime
         Me.LabelCover2.Location = New System.Drawing.Point(466, 298)
         Me.LabelCover2.Name = "LabelCover2"
-        Me.LabelCover2.Size = New System.Drawing.Size(61, AB_DELTA_LEFT)
+        Me.LabelCover2.Size = New System.Drawing.Size(61, 13)
         Me.LabelCover2.TabIndex = 133
         Me.LabelCover2.Text = "cover page"
         Me.LabelCover2.Visible = False
@@ -708,7 +708,7 @@ Partial Class FormMainPreview
         Me.LabelCover3.ForeColor = System.Drawing.Color.Lime
         Me.LabelCover3.Location = New System.Drawing.Point(732, 298)
         Me.LabelCover3.Name = "LabelCover3"
-        Me.LabelCover3.Size = New System.Drawing.Size(61, AB_DELTA_LEFT)
+        Me.LabelCover3.Size = New System.Drawing.Size(61, 13)
         Me.LabelCover3.TabIndex = 134
         Me.LabelCover3.Text = "cover page"
         Me.LabelCover3.Visible = False
@@ -720,7 +720,7 @@ Partial Class FormMainPreview
         Me.LabelCom.ForeColor = System.Drawing.Color.Lime
         Me.LabelCom.Location = New System.Drawing.Point(359, 600)
         Me.LabelCom.Name = "LabelCom"
-        Me.LabelCom.Size = New System.Drawing.Size(53, AB_DELTA_LEFT)
+        Me.LabelCom.Size = New System.Drawing.Size(53, 13)
         Me.LabelCom.TabIndex = 136
         Me.LabelCom.Text = "COM??"
         Me.LabelCom.Visible = False
@@ -743,14 +743,14 @@ Partial Class FormMainPreview
         Me.ListBoxReadMidi.FormattingEnabled = True
         Me.ListBoxReadMidi.Location = New System.Drawing.Point(869, 102)
         Me.ListBoxReadMidi.Name = "ListBoxReadMidi"
-        Me.ListBoxReadMidi.Size = New System.Drawing.Size(LeftCheck_d1, 108)
+        Me.ListBoxReadMidi.Size = New System.Drawing.Size(100, 108)
         Me.ListBoxReadMidi.TabIndex = 137
         Me.ListBoxReadMidi.Visible = False
         '
         'TimerKeyb
         '
         Me.TimerKeyb.Enabled = True
-        Me.TimerKeyb.Interval = CORNICE_TABLET_HEIGHT
+        Me.TimerKeyb.Interval = 200
         '
         'LabelMidiCommand
         '
@@ -802,7 +802,7 @@ Partial Class FormMainPreview
         Me.Label6.ForeColor = System.Drawing.Color.Lime
         Me.Label6.Location = New System.Drawing.Point(354, 582)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(AB_DELTA_LEFT, AB_DELTA_LEFT)
+        Me.Label6.Size = New System.Drawing.Size(13, 13)
         Me.Label6.TabIndex = 150
         Me.Label6.Text = "0"
         Me.Label6.Visible = False
@@ -814,7 +814,7 @@ Partial Class FormMainPreview
         Me.Label5.ForeColor = System.Drawing.Color.Aqua
         Me.Label5.Location = New System.Drawing.Point(327, 582)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(AB_DELTA_LEFT, AB_DELTA_LEFT)
+        Me.Label5.Size = New System.Drawing.Size(13, 13)
         Me.Label5.TabIndex = 149
         Me.Label5.Text = "0"
         Me.Label5.Visible = False
@@ -826,7 +826,7 @@ Partial Class FormMainPreview
         Me.Label1.ForeColor = System.Drawing.Color.Aqua
         Me.Label1.Location = New System.Drawing.Point(308, 582)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(AB_DELTA_LEFT, AB_DELTA_LEFT)
+        Me.Label1.Size = New System.Drawing.Size(13, 13)
         Me.Label1.TabIndex = 148
         Me.Label1.Text = "0"
         Me.Label1.Visible = False
@@ -838,7 +838,7 @@ Partial Class FormMainPreview
         Me.Label2.ForeColor = System.Drawing.Color.White
         Me.Label2.Location = New System.Drawing.Point(292, 523)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(67, AB_DELTA_LEFT)
+        Me.Label2.Size = New System.Drawing.Size(67, 13)
         Me.Label2.TabIndex = 151
         Me.Label2.Text = "Sync Audio :"
         Me.Label2.Visible = False
@@ -857,7 +857,7 @@ Partial Class FormMainPreview
         Me.LabelTwitter.Location = New System.Drawing.Point(814, 599)
         Me.LabelTwitter.Name = "LabelTwitter"
         Me.LabelTwitter.Size = New System.Drawing.Size(30, 30)
-        Me.LabelTwitter.TabIndex = CONTENUTO_TABLET_HEIGHT
+        Me.LabelTwitter.TabIndex = 155
         '
         'LabelLinkFaceBook
         '
@@ -964,7 +964,7 @@ Partial Class FormMainPreview
         Me.LabelAllCode.BackColor = System.Drawing.Color.Transparent
         Me.LabelAllCode.Font = New System.Drawing.Font("Arial Narrow", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.LabelAllCode.ForeColor = System.Drawing.Color.Transparent
-        Me.LabelAllCode.Location = New System.Drawing.Point(614, sizeForm_H)
+        Me.LabelAllCode.Location = New System.Drawing.Point(614, 610)
         Me.LabelAllCode.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.LabelAllCode.Name = "LabelAllCode"
         Me.LabelAllCode.Size = New System.Drawing.Size(75, 15)
@@ -1008,7 +1008,7 @@ Partial Class FormMainPreview
         Me.Label3.Location = New System.Drawing.Point(14, 6)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(40, 14)
-        Me.Label3.TabIndex = CORNICE_TABLET_HEIGHT
+        Me.Label3.TabIndex = 200
         Me.Label3.Text = "Setting"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -1089,7 +1089,7 @@ Partial Class FormMainPreview
         Me.PanelHelp.BackColor = System.Drawing.Color.Transparent
         Me.PanelHelp.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PanelHelp.Controls.Add(Me.ButtonHELP)
-        Me.PanelHelp.Location = New System.Drawing.Point(5, CONTENUTO_TABLET_TOP)
+        Me.PanelHelp.Location = New System.Drawing.Point(5, 95)
         Me.PanelHelp.Name = "PanelHelp"
         Me.PanelHelp.Size = New System.Drawing.Size(58, 34)
         Me.PanelHelp.TabIndex = 210
@@ -1121,7 +1121,7 @@ Partial Class FormMainPreview
         Me.PanelPList.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PanelPList.Location = New System.Drawing.Point(75, 274)
         Me.PanelPList.Name = "PanelPList"
-        Me.PanelPList.Size = New System.Drawing.Size(CONTENUTO_TABLET_WIDTH, 45)
+        Me.PanelPList.Size = New System.Drawing.Size(130, 45)
         Me.PanelPList.TabIndex = 210
         Me.PanelPList.Visible = False
         '
@@ -1182,9 +1182,9 @@ Partial Class FormMainPreview
         Me.LabelVersion.BackColor = System.Drawing.Color.Transparent
         Me.LabelVersion.Font = New System.Drawing.Font("Arial", 14.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.LabelVersion.ForeColor = System.Drawing.Color.Gainsboro
-        Me.LabelVersion.Location = New System.Drawing.Point(CORNICE_TABLET_HEIGHT, 518)
+        Me.LabelVersion.Location = New System.Drawing.Point(200, 518)
         Me.LabelVersion.Name = "LabelVersion"
-        Me.LabelVersion.Size = New System.Drawing.Size(LEFT_PANELS, 21)
+        Me.LabelVersion.Size = New System.Drawing.Size(69, 21)
         Me.LabelVersion.TabIndex = 220
         Me.LabelVersion.Text = "v.2.0"
         Me.LabelVersion.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -1206,7 +1206,7 @@ Partial Class FormMainPreview
         Me.LabelVolumeL.ForeColor = System.Drawing.Color.MintCream
         Me.LabelVolumeL.Location = New System.Drawing.Point(885, 531)
         Me.LabelVolumeL.Name = "LabelVolumeL"
-        Me.LabelVolumeL.Size = New System.Drawing.Size(25, AB_DELTA_LEFT)
+        Me.LabelVolumeL.Size = New System.Drawing.Size(25, 13)
         Me.LabelVolumeL.TabIndex = 222
         Me.LabelVolumeL.Text = "100"
         Me.LabelVolumeL.Visible = False
@@ -1218,7 +1218,7 @@ Partial Class FormMainPreview
         Me.LabelVolumeR.ForeColor = System.Drawing.Color.MintCream
         Me.LabelVolumeR.Location = New System.Drawing.Point(906, 531)
         Me.LabelVolumeR.Name = "LabelVolumeR"
-        Me.LabelVolumeR.Size = New System.Drawing.Size(25, AB_DELTA_LEFT)
+        Me.LabelVolumeR.Size = New System.Drawing.Size(25, 13)
         Me.LabelVolumeR.TabIndex = 223
         Me.LabelVolumeR.Text = "100"
         Me.LabelVolumeR.Visible = False
@@ -1230,7 +1230,7 @@ Partial Class FormMainPreview
         Me.LabelBalance.ForeColor = System.Drawing.Color.MintCream
         Me.LabelBalance.Location = New System.Drawing.Point(905, 570)
         Me.LabelBalance.Name = "LabelBalance"
-        Me.LabelBalance.Size = New System.Drawing.Size(28, AB_DELTA_LEFT)
+        Me.LabelBalance.Size = New System.Drawing.Size(28, 13)
         Me.LabelBalance.TabIndex = 224
         Me.LabelBalance.Text = "-100"
         Me.LabelBalance.Visible = False
@@ -1252,7 +1252,7 @@ Partial Class FormMainPreview
         Me.LabelVolume.ForeColor = System.Drawing.Color.MintCream
         Me.LabelVolume.Location = New System.Drawing.Point(891, 549)
         Me.LabelVolume.Name = "LabelVolume"
-        Me.LabelVolume.Size = New System.Drawing.Size(25, AB_DELTA_LEFT)
+        Me.LabelVolume.Size = New System.Drawing.Size(25, 13)
         Me.LabelVolume.TabIndex = 226
         Me.LabelVolume.Text = "100"
         Me.LabelVolume.Visible = False
@@ -1264,7 +1264,7 @@ Partial Class FormMainPreview
         Me.Label4.ForeColor = System.Drawing.Color.MintCream
         Me.Label4.Location = New System.Drawing.Point(859, 570)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(49, AB_DELTA_LEFT)
+        Me.Label4.Size = New System.Drawing.Size(49, 13)
         Me.Label4.TabIndex = 227
         Me.Label4.Text = "Balance:"
         Me.Label4.Visible = False
@@ -1276,7 +1276,7 @@ Partial Class FormMainPreview
         Me.Label7.ForeColor = System.Drawing.Color.MintCream
         Me.Label7.Location = New System.Drawing.Point(847, 548)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(45, AB_DELTA_LEFT)
+        Me.Label7.Size = New System.Drawing.Size(45, 13)
         Me.Label7.TabIndex = 228
         Me.Label7.Text = "Volume:"
         Me.Label7.Visible = False
@@ -1288,7 +1288,7 @@ Partial Class FormMainPreview
         Me.AxWindowsMediaPlayer2.Name = "AxWindowsMediaPlayer2"
         Me.AxWindowsMediaPlayer2.OcxState = CType(resources.GetObject("AxWindowsMediaPlayer2.OcxState"), System.Windows.Forms.AxHost.State)
         Me.AxWindowsMediaPlayer2.Size = New System.Drawing.Size(132, 44)
-        Me.AxWindowsMediaPlayer2.TabIndex = DELTA_OUT
+        Me.AxWindowsMediaPlayer2.TabIndex = 115
         Me.AxWindowsMediaPlayer2.Visible = False
         '
         'AxWindowsMediaPlayerD3
