@@ -339,8 +339,8 @@ Partial Public Class FormMainPreview
 
     Private Sub btnHome_MouseClick(sender As Object, e As MouseEventArgs) Handles btnHome.MouseClick
         'salvo posizione finestra
-        PublicPreview.arrayINI(6) = Me.Left
-        PublicPreview.arrayINI(7) = Me.Top
+        PublicPreview.arrayINI(LEFT_MAIN) = Me.Left
+        PublicPreview.arrayINI(TOP_MAIN) = Me.Top
 
         System.IO.File.WriteAllLines(dirEseguibileData & "\Init.txt", PublicPreview.arrayINI)
 
@@ -476,14 +476,14 @@ Partial Public Class FormMainPreview
             If Not AxWindowsMediaPlayer1.settings.mute Then
                 ButtonFaderOutput1.Top = Cursor.Position.Y - MouseY_fader
 
-                ' Top is clamped to the range 365 to Y_MIN_OUT, and a larger Top puts the knob
+                ' Top is clamped to the range Y_MAX_OUT to Y_MIN_OUT, and a larger Top puts the knob
                 ' lower on screen.
                 If ButtonFaderOutput1.Top > Y_MIN_OUT Then
                     ButtonFaderOutput1.Top = Y_MIN_OUT
                 End If
 
-                If ButtonFaderOutput1.Top < 365 Then
-                    ButtonFaderOutput1.Top = 365
+                If ButtonFaderOutput1.Top < Y_MAX_OUT Then
+                    ButtonFaderOutput1.Top = Y_MAX_OUT
                 End If
 
                 SetVolume_LEFT_RIGHT()
@@ -510,8 +510,8 @@ Partial Public Class FormMainPreview
                 If ButtonFaderOutput2.Top > Y_MIN_OUT Then
                     ButtonFaderOutput2.Top = Y_MIN_OUT
                 End If
-                If ButtonFaderOutput2.Top < 365 Then
-                    ButtonFaderOutput2.Top = 365
+                If ButtonFaderOutput2.Top < Y_MAX_OUT Then
+                    ButtonFaderOutput2.Top = Y_MAX_OUT
                 End If
 
                 SetVolume_LEFT_RIGHT()
@@ -538,8 +538,8 @@ Partial Public Class FormMainPreview
                 If ButtonFaderMaster.Top > Y_MIN_OUT Then
                     ButtonFaderMaster.Top = Y_MIN_OUT
                 End If
-                If ButtonFaderMaster.Top < 365 Then
-                    ButtonFaderMaster.Top = 365
+                If ButtonFaderMaster.Top < Y_MAX_OUT Then
+                    ButtonFaderMaster.Top = Y_MAX_OUT
                 End If
 
                 SetVolume_LEFT_RIGHT()

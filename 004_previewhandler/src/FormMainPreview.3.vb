@@ -39,8 +39,8 @@ Partial Public Class FormMainPreview
         ' After ReadInitFile succeeds, arrayINI is read at these indexes: 0 project folder, 1
         ' database file, 2 playlist id, 3 song id, 6 and 7 form position, 9 serial port, 10
         ' version text. The added backslash lets file names be appended directly.
-        pathProject = arrayINI(0) & "\"
-        nameProject = arrayINI(1)
+        pathProject = arrayINI(PATH_DB) & "\"
+        nameProject = arrayINI(NAME_DB)
         If My.Computer.FileSystem.FileExists(pathProject & nameProject) = False Then
             MsgBoxPMS("Database :" & pathProject & nameProject & NO_DATABASE, "Ok", Response)
             End
@@ -57,8 +57,8 @@ Partial Public Class FormMainPreview
         init_button()
         init_Picture()
         init_components()
-        indicePL = arrayINI(2)
-        indicePLSong = arrayINI(3)
+        indicePL = arrayINI(LAST_PL)
+        indicePLSong = arrayINI(LAST_SONG)
         '**************FILL SONG FOR ALL PLAYLIST***********************************
         Dim count As Int16 = 0
         For i As Int16 = 0 To NumPList - 1  'collect Playlist  item
@@ -144,7 +144,7 @@ Partial Public Class FormMainPreview
 #End Region
 #Region "init menu"
     Public Sub init_menu()
-        PanelAudio.Top = 80
+        PanelAudio.Top = TOP_PANEL_AUDIO
         ButtonAudio1.ForeColor = Color.Lime
         ButtonAudio2.ForeColor = Color.White
         PanelAudio.Visible = False
@@ -183,16 +183,16 @@ Partial Public Class FormMainPreview
 #Region "init pictureboxes"
     Public Sub init_Picture()
         ' CInt throws if a stored position is not numeric.
-        Me.Left = CInt(arrayINI(6))
-        Me.Top = CInt(arrayINI(7))
+        Me.Left = CInt(arrayINI(LEFT_MAIN))
+        Me.Top = CInt(arrayINI(TOP_MAIN))
         Me.BackgroundImage = ClassPMS.ImgByResources("SFONDO", "preview_handler")
         Me.BackgroundImageLayout = ImageLayout.Stretch
         Me.Size = New Size(sizeForm_W, sizeForm_H)
 
         PictureBoxDevice1.BackgroundImageLayout = ImageLayout.Stretch
         PictureBoxDevice1Contens.SizeMode = PictureBoxSizeMode.StretchImage
-        AxWindowsMediaPlayerD1.Location = New Point(110, 120)
-        AxWindowsMediaPlayerD1.Size = New Size(190, 135)
+        AxWindowsMediaPlayerD1.Location = New Point(CONTENUTO_PLAY_VIDEO1_LEFT, CONTENUTO_PLAY_VIDEO_TOP)
+        AxWindowsMediaPlayerD1.Size = New Size(CONTENUTO_PLAY_VIDEO_WIDTH, CONTENUTO_PLAYVIDEO_HEIGHT)
         AxWindowsMediaPlayerD1.uiMode = "none"
         ' The video players are muted and set to loop. Sound comes only from AxWindowsMediaPlayer1
         ' and AxWindowsMediaPlayer2.
@@ -201,16 +201,16 @@ Partial Public Class FormMainPreview
 
         PictureBoxDevice2.BackgroundImageLayout = ImageLayout.Stretch
         PictureBoxDevice2Contens.SizeMode = PictureBoxSizeMode.StretchImage
-        AxWindowsMediaPlayerD2.Location = New Point(370, 120)
-        AxWindowsMediaPlayerD2.Size = New Size(190, 135)
+        AxWindowsMediaPlayerD2.Location = New Point(CONTENUTO_PLAY_VIDEO2_LEFT, CONTENUTO_PLAY_VIDEO_TOP)
+        AxWindowsMediaPlayerD2.Size = New Size(CONTENUTO_PLAY_VIDEO_WIDTH, CONTENUTO_PLAYVIDEO_HEIGHT)
         AxWindowsMediaPlayerD2.uiMode = "none"
         AxWindowsMediaPlayerD2.settings.volume = 0
         AxWindowsMediaPlayerD2.settings.setMode("loop", True)
 
         PictureBoxDevice3.BackgroundImageLayout = ImageLayout.Stretch
         PictureBoxDevice3Contens.SizeMode = PictureBoxSizeMode.StretchImage
-        AxWindowsMediaPlayerD3.Location = New Point(630, 120)
-        AxWindowsMediaPlayerD3.Size = New Size(190, 135)
+        AxWindowsMediaPlayerD3.Location = New Point(CONTENUTO_PLAY_VIDEO3_LEFT, CONTENUTO_PLAY_VIDEO_TOP)
+        AxWindowsMediaPlayerD3.Size = New Size(CONTENUTO_PLAY_VIDEO_WIDTH, CONTENUTO_PLAYVIDEO_HEIGHT)
         AxWindowsMediaPlayerD3.uiMode = "none"
         AxWindowsMediaPlayerD3.settings.volume = 0
         AxWindowsMediaPlayerD3.settings.setMode("loop", True)
@@ -278,7 +278,7 @@ Partial Public Class FormMainPreview
         With LabelVersion
             .Left = 199
             .Top = 525
-            .Text = "v " & arrayINI(10)
+            .Text = "v " & arrayINI(VERSIONE)
         End With
         LabelCom.Text = portname
         LabelDevice1NoLoad.Left = 137
@@ -304,7 +304,7 @@ Partial Public Class FormMainPreview
 #End Region
 #Region "SUB DI APPOGGIO x init"
     Public Sub init_port()
-        portname = arrayINI(9)
+        portname = arrayINI(PORT_NAME)
         If RS232_driver.init_portRS232(portname, baudRate, 8, Parity.None, StopBits.One, "None", 500) Then
             outLabelWarning(LabelWarning, True, RS232_PORT_IS_OPEN, True, 2000)
         Else

@@ -457,7 +457,7 @@ Partial Public Class FormMainPreview
 
             ' Index 11 is the twelfth line of the file. It must be exactly "1" for True, with no
             ' trimming. A file shorter than twelve lines throws IndexOutOfRangeException here.
-            If arrayINI(11) = "1" Then
+            If arrayINI(SOTTOPROGRAMMA) = "1" Then
 
 
                 Return True

@@ -65,7 +65,7 @@ Partial Public Class FormMainPreview
                 ' The tablet content sits 20 px right of and 23 px below the frame: the frame is
                 ' at 120,72 and the content at 140,95. The content is 130x155 inside a 170x200
                 ' frame.
-                MyClass.PictureBoxDevice1.Location = New Point(120, CORNICE_TABLET_TOP)
+                MyClass.PictureBoxDevice1.Location = New Point(CORNICE_TABLET1_LEFT, CORNICE_TABLET_TOP)
                 MyClass.PictureBoxDevice1.Size = New Size(CORNICE_TABLET_WIDTH, CORNICE_TABLET_HEIGHT)
                 MyClass.PictureBoxDevice1.BackgroundImage = ClassPMS.ImgByResources("CORNICE_TABLET", "preview_handler")
                 MyClass.PictureBoxDevice1Contens.Location = New Point(CONTENUTO_TABLET1_LEFT, CONTENUTO_TABLET_TOP)
@@ -108,13 +108,13 @@ Partial Public Class FormMainPreview
             ElseIf device1_type = "I" Then
                 ' The image frame is 250x205 at 80,80. The content at +30,+40 with a size of
                 ' 190x135 leaves 30 px on the right and 30 px at the bottom.
-                MyClass.PictureBoxDevice1.Location = New Point(80, 80)
-                MyClass.PictureBoxDevice1.Size = New Size(250, 205)
+                MyClass.PictureBoxDevice1.Location = New Point(CORNICE_IMG1_LEFT, CORNICE_IMG_TOP)
+                MyClass.PictureBoxDevice1.Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
                 MyClass.PictureBoxDevice1.BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES", "preview_handler")
                 MyClass.PictureBoxDevice1.Visible = True
 
-                MyClass.PictureBoxDevice1Contens.Location = New Point(80 + 30, 80 + 40)
-                MyClass.PictureBoxDevice1Contens.Size = New Size(190, 135)
+                MyClass.PictureBoxDevice1Contens.Location = New Point(CONTENUTO_IMG1_LEFT, CONTENUTO_IMG_TOP)
+                MyClass.PictureBoxDevice1Contens.Size = New Size(CONTENUTO_IMG_WIDTH, CONTENUTO_IMG_HEIGHT)
 
                 If (Me.CoverPage1Visible = True And Me.CoverPage <> "--" And My.Computer.FileSystem.FileExists(Me.CoverPage) = True) Then
                     ' esiste e visbile 
@@ -154,15 +154,15 @@ Partial Public Class FormMainPreview
                     MyClass.AxWindowsMediaPlayerD1.Visible = False
                     ' A video cover or logo sits at top 118, two pixels higher than the 120 used
                     ' by the image device.
-                    MyClass.PictureBoxDevice1Contens.Location = New Point(80 + 30, CONTENUTO_VIDEO_TOP)
-                    MyClass.PictureBoxDevice1Contens.Size = New Size(190, 135)
+                    MyClass.PictureBoxDevice1Contens.Location = New Point(CONTENUTO_VIDEO1_LEFT, CONTENUTO_VIDEO_TOP)
+                    MyClass.PictureBoxDevice1Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
                     MyClass.PictureBoxDevice1Contens.Image = Image.FromFile(Me.CoverPage)
                 ElseIf (Me.CoverPage1Visible = True And (Me.CoverPage = "--" Or My.Computer.FileSystem.FileExists(Me.CoverPage) = False)) Then
                     ' e visibile ma non esiste 
                     MyClass.PictureBoxDevice1Contens.Visible = True
                     MyClass.AxWindowsMediaPlayerD1.Visible = False
-                    MyClass.PictureBoxDevice1Contens.Location = New Point(80 + 30, CONTENUTO_VIDEO_TOP)
-                    MyClass.PictureBoxDevice1Contens.Size = New Size(190, 135)
+                    MyClass.PictureBoxDevice1Contens.Location = New Point(CONTENUTO_VIDEO1_LEFT, CONTENUTO_VIDEO_TOP)
+                    MyClass.PictureBoxDevice1Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
                     MyClass.PictureBoxDevice1Contens.Image = ClassPMS.ImgByResources("LOGO_MUSIC_O", "ALL")
                 ElseIf (Me.CoverPage1Visible = False) Then
                     Dim filenameOrFullPathname As String = ""
@@ -186,8 +186,8 @@ Partial Public Class FormMainPreview
                         ' si blocca qui con filenameOrFullPathname   genera polimorfismo 
                         MyClass.PictureBoxDevice1Contens.Visible = True
                         MyClass.AxWindowsMediaPlayerD1.Visible = False
-                        MyClass.PictureBoxDevice1Contens.Location = New Point(80 + 30, CONTENUTO_VIDEO_TOP)
-                        MyClass.PictureBoxDevice1Contens.Size = New Size(190, 135)
+                        MyClass.PictureBoxDevice1Contens.Location = New Point(CONTENUTO_VIDEO1_LEFT, CONTENUTO_VIDEO_TOP)
+                        MyClass.PictureBoxDevice1Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
                         MyClass.PictureBoxDevice1Contens.Image = ClassPMS.ImgByResources("LOGO_MUSIC_O", "ALL")
                     End If
                 End If
@@ -292,13 +292,13 @@ Partial Public Class FormMainPreview
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_TABLET_ON", "preview_handler")
                     .Visible = True
                 ElseIf (device1_type = "I") Then
-                    .Size = New Size(250, 205)
-                    .Location = New Point(80, 80)
+                    .Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
+                    .Location = New Point(CORNICE_IMG1_LEFT, CORNICE_IMG_TOP)
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES_ON", "preview_handler")
                     .Visible = True
                 ElseIf (device1_type = "V") Then
-                    .Size = New Size(250, 205)
-                    .Location = New Point(80, 80)
+                    .Size = New Size(CORNICE_VIDEO_WIDTH, CORNICE_VIDEO_HEIGHT)
+                    .Location = New Point(CORNICE_VIDEO1_LEFT, CORNICE_VIDEO_TOP)
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_VIDEO_ON", "preview_handler")
                     .Visible = True
                 End If
@@ -318,17 +318,17 @@ Partial Public Class FormMainPreview
                     Case "T"
                         ' The off state restores the same tablet geometry that init_device1 sets.
                         .Size = New Size(CORNICE_TABLET_WIDTH, CORNICE_TABLET_HEIGHT)
-                        .Location = New Point(120, CORNICE_TABLET_TOP)
+                        .Location = New Point(CORNICE_TABLET1_LEFT, CORNICE_TABLET_TOP)
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_TABLET", "preview_handler")
                         .Visible = True
                     Case "I"
-                        .Size = New Size(250, 205)
-                        .Location = New Point(80, 80)
+                        .Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
+                        .Location = New Point(CORNICE_IMG1_LEFT, CORNICE_IMG_TOP)
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES", "preview_handler")
                         .Visible = True
                     Case "V"
-                        .Size = New Size(250, 205)
-                        .Location = New Point(80, 80)
+                        .Size = New Size(CORNICE_VIDEO_WIDTH, CORNICE_VIDEO_HEIGHT)
+                        .Location = New Point(CORNICE_VIDEO1_LEFT, CORNICE_VIDEO_TOP)
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_VIDEO", "preview_handler")
                         .Visible = True
                 End Select
@@ -421,13 +421,13 @@ Partial Public Class FormMainPreview
             ElseIf device2_type = "I" Then
                 ' Device 2's image frame is also shifted 260 px, from 80 to 340. The content
                 ' offset of +30,+40 is unchanged.
-                MyClass.PictureBoxDevice2.Location = New Point(340, 80)
-                MyClass.PictureBoxDevice2.Size = New Size(250, 205)
+                MyClass.PictureBoxDevice2.Location = New Point(CORNICE_IMG2_LEFT, CORNICE_IMG_TOP)
+                MyClass.PictureBoxDevice2.Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
                 MyClass.PictureBoxDevice2.BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES", "preview_handler")
                 MyClass.PictureBoxDevice2.Visible = True
 
-                MyClass.PictureBoxDevice2Contens.Location = New Point(340 + 30, 80 + 40)
-                MyClass.PictureBoxDevice2Contens.Size = New Size(190, 135)
+                MyClass.PictureBoxDevice2Contens.Location = New Point(CONTENUTO_IMG2_LEFT, CONTENUTO_IMG_TOP)
+                MyClass.PictureBoxDevice2Contens.Size = New Size(CONTENUTO_IMG_WIDTH, CONTENUTO_IMG_HEIGHT)
 
                 If (Me.CoverPage2Visible = True And Me.CoverPage <> "--" And My.Computer.FileSystem.FileExists(Me.CoverPage) = True) Then
                     ' esiste e visbile 
@@ -463,15 +463,15 @@ Partial Public Class FormMainPreview
                     ' esiste e visbile 
                     MyClass.PictureBoxDevice2Contens.Visible = True
                     MyClass.AxWindowsMediaPlayerD2.Visible = False
-                    MyClass.PictureBoxDevice2Contens.Location = New Point(340 + 30, CONTENUTO_VIDEO_TOP)
-                    MyClass.PictureBoxDevice2Contens.Size = New Size(190, 135)
+                    MyClass.PictureBoxDevice2Contens.Location = New Point(CONTENUTO_VIDEO2_LEFT, CONTENUTO_VIDEO_TOP)
+                    MyClass.PictureBoxDevice2Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
                     MyClass.PictureBoxDevice2Contens.Image = Image.FromFile(Me.CoverPage)
                 ElseIf (Me.CoverPage2Visible = True And (Me.CoverPage = "--" Or My.Computer.FileSystem.FileExists(Me.CoverPage) = False)) Then
                     ' e visibile ma non esiste 
                     MyClass.PictureBoxDevice2Contens.Visible = True
                     MyClass.AxWindowsMediaPlayerD2.Visible = False
-                    MyClass.PictureBoxDevice2Contens.Location = New Point(340 + 30, CONTENUTO_VIDEO_TOP)
-                    MyClass.PictureBoxDevice2Contens.Size = New Size(190, 135)
+                    MyClass.PictureBoxDevice2Contens.Location = New Point(CONTENUTO_VIDEO2_LEFT, CONTENUTO_VIDEO_TOP)
+                    MyClass.PictureBoxDevice2Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
                     MyClass.PictureBoxDevice2Contens.Image = ClassPMS.ImgByResources("LOGO_MUSIC_O", "ALL")
                 ElseIf (Me.CoverPage2Visible = False) Then
                     Dim filenameOrFullPathname As String = ""
@@ -494,8 +494,8 @@ Partial Public Class FormMainPreview
                         ' si blocca qui con filenameOrFullPathname   genera polimorfismo 
                         MyClass.PictureBoxDevice2Contens.Visible = True
                         MyClass.AxWindowsMediaPlayerD2.Visible = False
-                        MyClass.PictureBoxDevice2Contens.Location = New Point(340 + 30, CONTENUTO_VIDEO_TOP)
-                        MyClass.PictureBoxDevice2Contens.Size = New Size(190, 135)
+                        MyClass.PictureBoxDevice2Contens.Location = New Point(CONTENUTO_VIDEO2_LEFT, CONTENUTO_VIDEO_TOP)
+                        MyClass.PictureBoxDevice2Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
                         MyClass.PictureBoxDevice2Contens.Image = ClassPMS.ImgByResources("LOGO_MUSIC_O", "ALL")
                     End If
                 End If

@@ -111,13 +111,13 @@ Partial Public Class FormMainPreview
                 ElseIf device2_type = "I" Then
                     ' For image and video only the background changes; size and position stay as
                     ' in the normal state.
-                    .Size = New Size(250, 205)
-                    .Location = New Point(340, 80)
+                    .Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
+                    .Location = New Point(CORNICE_IMG2_LEFT, CORNICE_IMG_TOP)
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES_ON", "preview_handler")
                     .Visible = True
                 ElseIf device2_type = "V" Then
-                    .Size = New Size(250, 205)
-                    .Location = New Point(340, 80)
+                    .Size = New Size(CORNICE_VIDEO_WIDTH, CORNICE_VIDEO_HEIGHT)
+                    .Location = New Point(CORNICE_VIDEO2_LEFT, CORNICE_VIDEO_TOP)
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_VIDEO_ON", "preview_handler")
                     .Visible = True
                 End If
@@ -139,13 +139,13 @@ Partial Public Class FormMainPreview
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_TABLET", "preview_handler")
                         .Visible = True
                     Case "I"
-                        .Size = New Size(250, 205)
-                        .Location = New Point(340, 80)
+                        .Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
+                        .Location = New Point(CORNICE_IMG2_LEFT, CORNICE_IMG_TOP)
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES", "preview_handler")
                         .Visible = True
                     Case "V"
-                        .Size = New Size(250, 205)
-                        .Location = New Point(340, 80)
+                        .Size = New Size(CORNICE_VIDEO_WIDTH, CORNICE_VIDEO_HEIGHT)
+                        .Location = New Point(CORNICE_VIDEO2_LEFT, CORNICE_VIDEO_TOP)
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_VIDEO", "preview_handler")
                         .Visible = True
                 End Select
@@ -225,14 +225,14 @@ Partial Public Class FormMainPreview
                 PictureBoxDevice3Contens.Visible = True
                 AxWindowsMediaPlayerD3.Visible = False
             ElseIf device3_type = "I" Then
-                PictureBoxDevice3.Location = New Point(600, 80)
-                PictureBoxDevice3.Size = New Size(250, 205)
+                PictureBoxDevice3.Location = New Point(CORNICE_IMG3_LEFT, CORNICE_IMG_TOP)
+                PictureBoxDevice3.Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
                 PictureBoxDevice3.BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES", "preview_handler")
                 PictureBoxDevice3.Visible = True
 
                 ' Image content sits 30 px inside the frame on each side and 40 px below its top.
-                PictureBoxDevice3Contens.Location = New Point(630, 120)
-                PictureBoxDevice3Contens.Size = New Size(190, 135)
+                PictureBoxDevice3Contens.Location = New Point(CONTENUTO_IMG3_LEFT, CONTENUTO_IMG_TOP)
+                PictureBoxDevice3Contens.Size = New Size(CONTENUTO_IMG_WIDTH, CONTENUTO_IMG_HEIGHT)
 
                 If CoverPage3Visible = True And (CoverPage <> "--") And My.Computer.FileSystem.FileExists(CoverPage) Then
                     PictureBoxDevice3Contens.Image = Image.FromFile(CoverPage)
@@ -261,16 +261,16 @@ Partial Public Class FormMainPreview
                     PictureBoxDevice3Contens.Visible = True
                     AxWindowsMediaPlayerD3.Visible = False
 
-                    PictureBoxDevice3Contens.Location = New Point(630, CONTENUTO_VIDEO_TOP)
-                    PictureBoxDevice3Contens.Size = New Size(190, 135)
+                    PictureBoxDevice3Contens.Location = New Point(CONTENUTO_VIDEO3_LEFT, CONTENUTO_VIDEO_TOP)
+                    PictureBoxDevice3Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
 
                     PictureBoxDevice3Contens.Image = Image.FromFile(CoverPage)
                 ElseIf CoverPage3Visible = True And ((CoverPage = "--") Or (Not My.Computer.FileSystem.FileExists(CoverPage))) Then
                     PictureBoxDevice3Contens.Visible = True
                     AxWindowsMediaPlayerD3.Visible = False
 
-                    PictureBoxDevice3Contens.Location = New Point(630, CONTENUTO_VIDEO_TOP)
-                    PictureBoxDevice3Contens.Size = New Size(190, 135)
+                    PictureBoxDevice3Contens.Location = New Point(CONTENUTO_VIDEO3_LEFT, CONTENUTO_VIDEO_TOP)
+                    PictureBoxDevice3Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
 
                     PictureBoxDevice3Contens.Image = ClassPMS.ImgByResources("LOGO_MUSIC_O", "ALL")
                 ElseIf CoverPage3Visible = False Then
@@ -289,8 +289,8 @@ Partial Public Class FormMainPreview
                         PictureBoxDevice3Contens.Visible = True
                         AxWindowsMediaPlayerD3.Visible = False
 
-                        PictureBoxDevice3Contens.Location = New Point(630, CONTENUTO_VIDEO_TOP)
-                        PictureBoxDevice3Contens.Size = New Size(190, 135)
+                        PictureBoxDevice3Contens.Location = New Point(CONTENUTO_VIDEO3_LEFT, CONTENUTO_VIDEO_TOP)
+                        PictureBoxDevice3Contens.Size = New Size(CONTENUTO_VIDEO_WIDTH, CONTENUTO_VIDEO_HEIGHT)
 
                         PictureBoxDevice3Contens.Image = ClassPMS.ImgByResources("LOGO_MUSIC_O", "ALL")
                     End If
@@ -386,13 +386,13 @@ Partial Public Class FormMainPreview
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_TABLET_ON", "preview_handler")
                     .Visible = True
                 ElseIf device3_type = "I" Then
-                    .Size = New Size(250, 205)
-                    .Location = New Point(600, 80)
+                    .Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
+                    .Location = New Point(CORNICE_IMG3_LEFT, CORNICE_IMG_TOP)
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES_ON", "preview_handler")
                     .Visible = True
                 ElseIf device3_type = "V" Then
-                    .Size = New Size(250, 205)
-                    .Location = New Point(600, 80)
+                    .Size = New Size(CORNICE_VIDEO_WIDTH, CORNICE_VIDEO_HEIGHT)
+                    .Location = New Point(CORNICE_VIDEO3_LEFT, CORNICE_VIDEO_TOP)
                     .BackgroundImage = ClassPMS.ImgByResources("CORNICE_VIDEO_ON", "preview_handler")
                     .Visible = True
                 End If
@@ -411,13 +411,13 @@ Partial Public Class FormMainPreview
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_TABLET", "preview_handler")
                         .Visible = True
                     Case "I"
-                        .Size = New Size(250, 205)
-                        .Location = New Point(600, 80)
+                        .Size = New Size(CORNICE_IMG_WIDTH, CORNICE_IMG_HEIGHT)
+                        .Location = New Point(CORNICE_IMG3_LEFT, CORNICE_IMG_TOP)
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_IMAGES", "preview_handler")
                         .Visible = True
                     Case "V"
-                        .Size = New Size(250, 205)
-                        .Location = New Point(600, 80)
+                        .Size = New Size(CORNICE_VIDEO_WIDTH, CORNICE_VIDEO_HEIGHT)
+                        .Location = New Point(CORNICE_VIDEO3_LEFT, CORNICE_VIDEO_TOP)
                         .BackgroundImage = ClassPMS.ImgByResources("CORNICE_VIDEO", "preview_handler")
                         .Visible = True
                 End Select

@@ -124,14 +124,14 @@ Partial Public Class FormMainPreview
                     .Visible = True
                     Select Case devName
                         Case "T"
-                            .Left = 185
-                            .Top = 60
+                            .Left = LeftPencil1
+                            .Top = TopPencil1
                         Case "V"
-                            .Left = 185
-                            .Top = 60
+                            .Left = LeftPencil1
+                            .Top = TopPencil1
                         Case "I"
-                            .Left = 185
-                            .Top = 60
+                            .Left = LeftPencil1
+                            .Top = TopPencil1
                         Case Else
                             .Visible = False
                     End Select
@@ -142,13 +142,13 @@ Partial Public Class FormMainPreview
                     Select Case devName
                         Case "T"
                             .Left = 445
-                            .Top = 60
+                            .Top = TopPencil2
                         Case "V"
                             .Left = 445
-                            .Top = 60
+                            .Top = TopPencil2
                         Case "I"
                             .Left = 445
-                            .Top = 60
+                            .Top = TopPencil2
                         Case Else
                             .Visible = False
                     End Select
@@ -159,13 +159,13 @@ Partial Public Class FormMainPreview
                     Select Case devName
                         Case "T"
                             .Left = 705
-                            .Top = 60
+                            .Top = TopPencil3
                         Case "V"
                             .Left = 705
-                            .Top = 60
+                            .Top = TopPencil3
                         Case "I"
                             .Left = 705
-                            .Top = 60
+                            .Top = TopPencil3
                         Case Else
                             .Visible = False
                     End Select
