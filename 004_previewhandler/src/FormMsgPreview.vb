@@ -14,7 +14,7 @@ Public Class FormMsgPreview
         init()
     End Sub
 
-    Private Sub FormEdit_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub FormMsgPreview_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         DragEnabled = True
         ' The offset runs from the form's top-left corner to the press point. It fits UShort only
         ' because the press lands inside the form, so it cannot be negative.
@@ -25,14 +25,14 @@ Public Class FormMsgPreview
     ''' <summary>
     ''' Uses the offset saved at MouseDown so the point under the cursor stays fixed while dragging.
     ''' </summary>
-    Private Sub FormEdit_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub FormMsgPreview_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If DragEnabled = True Then
             Me.Left = Cursor.Position.X - MouseX
             Me.Top = Cursor.Position.Y - MouseY
         End If
     End Sub
 
-    Private Sub FormEdit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Private Sub FormMsgPreview_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         DragEnabled = False
     End Sub
 
@@ -76,16 +76,16 @@ Public Class FormMsgPreview
         ButtonOk.BackgroundImage = ClassPMS.ImgByResources("OK", "ALL")
     End Sub
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.Click
+    Private Sub ButtonYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.Click
         DialogResult = DialogResult.Yes
         Me.Close()
     End Sub
 
-    Private Sub btnExit_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseEnter
+    Private Sub ButtonYes_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseEnter
         ButtonYes.BackgroundImage = ClassPMS.ImgByResources("YES_ON", "ALL")
     End Sub
 
-    Private Sub btnExit_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseLeave
+    Private Sub ButtonYes_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonYes.MouseLeave
         ButtonYes.BackgroundImage = ClassPMS.ImgByResources("YES", "ALL")
     End Sub
 
@@ -102,16 +102,16 @@ Public Class FormMsgPreview
         ButtonNo.BackgroundImage = ClassPMS.ImgByResources("NO", "ALL")
     End Sub
 
-    Private Sub btnAbort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+    Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
 
-    Private Sub btnAbort_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseEnter
+    Private Sub ButtonCancel_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseEnter
         ButtonCancel.BackgroundImage = ClassPMS.ImgByResources("CANCEL_ON", "ALL")
     End Sub
 
-    Private Sub btnAbort_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseLeave
+    Private Sub ButtonCancel_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.MouseLeave
         ButtonCancel.BackgroundImage = ClassPMS.ImgByResources("CANCEL", "ALL")
     End Sub
 
