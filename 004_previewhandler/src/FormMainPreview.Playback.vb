@@ -212,7 +212,7 @@ Partial Public Class FormMainPreview
 
 #Region "PLAY"
     ''' <summary>
-    ''' The play tick, on the model of the MIDI handler's: the heard track's position gives the time
+    ''' The play tick: the heard track's position gives the time
     ''' and the bar, and when a device marker or a MIDI code's time has passed since the last tick,
     ''' OutDevMidi shows the devices' items and sends the codes in force. With the looper on, reaching
     ''' B (and the first tick) goes to A. At the song's end it loops, continues to the next song after

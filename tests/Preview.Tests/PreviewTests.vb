@@ -37,7 +37,7 @@ Public Class MidiDevice
 End Class
 
 ''' <summary>
-''' The preview handler's jobs through FormMainPreview's own code, on the sample project that the host
+''' What the preview handler does, through FormMainPreview's own code, on the sample project that the host
 ''' stand-in makes under $HOME (playlist 1: "First Song" 12 s, devices T I V, modules Keys and Pads,
 ''' continues after a 3 s pause; "Second Song" stops at its end; "Third Song" loops twice).
 ''' </summary>
